@@ -1,0 +1,55 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents newRegText As Label
+    Friend WithEvents RegNameTB As TextBox
+    Friend WithEvents RegEntryBut As Button
+    Friend WithEvents Label4 As Label
+    Friend WithEvents flashTimer2 As Timer
+    Friend WithEvents FileControlPanel As Panel
+    Friend WithEvents Label5 As Label
+    Friend WithEvents fileCountMsg As TextBox
+    Friend WithEvents LoadImages As Button
+    Friend WithEvents aLine As Label
+    Friend WithEvents RemoveFileButton As Button
+    Friend WithEvents SelectCountMsg As TextBox
+    Friend WithEvents NoneButton As Button
+    Friend WithEvents AppendFilesChk As CheckBox
+    Friend WithEvents InvertButton As Button
+    Friend WithEvents AllButton As Button
+    Friend WithEvents Label37 As Label
+    Friend WithEvents uiDecoupleTimer As Timer
+    Friend WithEvents MessageTextBox As TextBox
+    Friend WithEvents ProgressPanel As Panel
+    Friend WithEvents MsgTextBox As Label
+    Friend WithEvents LoadProgressBar As ProgressBar
+    Friend WithEvents ViewTab As TabControl
+    Friend WithEvents ExplorerTab As TabPage
+    Private WithEvents BackButton As Button
+    Private WithEvents navigationHistoryCombo As ComboBox
+    Private WithEvents ForwardButton As Button
+    Friend WithEvents ExplorerBrowser As Microsoft.WindowsAPICodePack.Controls.WindowsForms.ExplorerBrowser
+    Friend WithEvents HeaderTab As TabPage
+    Friend WithEvents TBFolderIn As TextBox
+    Friend WithEvents KeywordSearchPanel As Panel
+    Friend WithEvents EditPanel As Panel
+    Friend WithEvents PlanDelBut As Button
+    Friend WithEvents PlanInsertBut As Button
+    Friend WithEvents PlanUpdateBut As Button
+    Friend WithEvents PropertyLibTitle As Label
+    Friend WithEvents NewKeywordPropertyCombo As ComboBox
+    Friend WithEvents NewLibKeywordCombo As ComboBox
+    Friend WithEvents KeyWorldLibTitle As Label
+    Friend WithEvents NotMatchingLight As TextBox
+    Friend WithEvents AliasMatchingLight As TextBox
+    Friend WithEvents MatchingLight As TextBox
+    Friend WithEvents HeaderNoMatchLight As TextBox
+    Friend WithEvents HeaderMatchLight As TextBox
+    Friend WithEvents HeaderAliasLight As TextBox
+    Friend WithEvents HeaderValsOLV1 As BrightIdeasSoftware.ObjectListView
+    Private WithEvents isEditable As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents Keyword As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents fullValue As BrightIdeasSoftware.OLVColumn
+    Friend WithEvents ViewUpdatesTab As TabPage
+    Friend WithEvents NewHeaderOLV As BrightIdeasSoftware.ObjectListView
+End Class
