@@ -399,7 +399,7 @@ Partial Public Class Form1
                 End Try
             End Try
         End If
-        If Not registrationOK And FITS4WinVerTB.Text <> "None" Then
+        If Not registrationOK And FITS4WinVerTB.Text <> "None" And FITS4WinVerTB.Text <> "is Not Installed" Then
             Dim dl As Long = Enigma_IDE64.EP_TrialDaysTotal()
             Dim dr As Long = Enigma_IDE64.EP_TrialDaysLeft()
             If dl > 0 And dr > 0 Then
@@ -600,6 +600,13 @@ Partial Public Class Form1
             triggeredby = ProcID.Myself
         End If
         appIsCurrently = ISCurrentlyTypes.isNothing
+    End Sub
+
+    ''' <summary>
+    ''' Ends an edit still open in the Editor, so that EditEntryList(entry) holds what was typed.
+    ''' </summary>
+    Private Sub ValidateEdit(entry As Integer)
+        If EditValOLV.IsCellEditing Then EditValOLV.FinishCellEdit()
     End Sub
 
     Private Sub DelAllBut_Click(sender As Object, e As EventArgs)

@@ -63,7 +63,7 @@ Partial Public Class Form1
         Try
             ' The handler may run off the UI thread; BeginInvoke queues the work onto the form's
             ' thread, and a failure to queue is ignored.
-            BeginInvoke(New MethodInvoker(Sub() AnonymousMethod3(args)))
+            BeginInvoke(New MethodInvoker(Sub() AnonymousMethod4(args)))
         Catch ex As Exception
         End Try
     End Sub

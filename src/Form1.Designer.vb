@@ -804,7 +804,6 @@ Partial Class Form1
         HeaderTab.Controls.Add(HeaderValsOLV1)
         HeaderTab.Controls.Add(KeywordSearchPanel)
         HeaderTab.Font = New Font("Microsoft Sans Serif", 8.25F, FontStyle.Bold, GraphicsUnit.Point, CByte(0))
-        HeaderTab.ImageKey = "(none)"
         HeaderTab.Location = New Point(4, 4)
         HeaderTab.Margin = New Padding(0)
         HeaderTab.Name = "HeaderTab"

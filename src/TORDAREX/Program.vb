@@ -18,7 +18,7 @@ Friend NotInheritable Class Program
         ' Both settings must come before the first window is created.
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
-        Application.Run(New Form1)
+        Application.Run(My.Forms.Form1)
     End Sub
 
 End Class

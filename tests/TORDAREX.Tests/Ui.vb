@@ -1,0 +1,121 @@
+Imports System.Reflection
+Imports System.Threading
+Imports TORDAREX
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program's window on one UI thread, as Program.Main does: the VB default instance of Form1
+''' belongs to the thread that made it, so every test body runs on that thread through Ui.Run.
+''' </summary>
+Public NotInheritable Class Ui
+    Private Shared marshal As Control
+
+    Private Shared Sub EnsureThread()
+        If marshal IsNot Nothing Then Return
+        Dim ready As New ManualResetEvent(False)
+        Dim t As New Thread(Sub()
+                                Application.EnableVisualStyles()
+                                Application.SetCompatibleTextRenderingDefault(False)
+                                marshal = New Control()
+                                marshal.CreateControl()
+                                ready.Set()
+                                Application.Run()
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        ready.WaitOne()
+    End Sub
+
+    Public Shared Sub Run(body As Action)
+        EnsureThread()
+        marshal.Invoke(body)
+    End Sub
+
+    ''' <summary>Lets queued events, timers and deferred list events run.</summary>
+    Public Shared Sub Pump(Optional milliseconds As Integer = 150)
+        Dim until As Date = Date.Now.AddMilliseconds(milliseconds)
+        Do
+            Application.DoEvents()
+            Thread.Sleep(5)
+        Loop While Date.Now < until
+    End Sub
+
+    ''' <summary>
+    ''' Opens the window as the program does. Under the test host the entry assembly is not the program,
+    ''' so its data files are read again from the program's own assembly, through its own reader.
+    ''' </summary>
+    Public Shared Function Start(Optional resetSettings As Boolean = True) As Form1
+        For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            open.Close()
+        Next
+        If resetSettings Then Global.TORDAREX.My.MySettings.Default.Reset()
+        Dim f As Form1 = Global.TORDAREX.My.MyProject.Forms.Form1
+        f.Show()
+        Pump()
+        If Assembly.GetEntryAssembly() IsNot GetType(Form1).Assembly Then
+            SetField(f, "executing_assembly", GetType(Form1).Assembly)
+            Invoke(f, "newFITSList")
+            f.MessageTextBox.Text = ""
+        End If
+        Return f
+    End Function
+
+    Public Shared Function GetField(target As Object, name As String) As Object
+        Return target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(target)
+    End Function
+
+    Public Shared Sub SetField(target As Object, name As String, value As Object)
+        target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).SetValue(target, value)
+    End Sub
+
+    ''' <summary>Calls one of the form's own methods or event handlers.</summary>
+    Public Shared Function Invoke(target As Object, name As String, ParamArray args() As Object) As Object
+        Dim m As MethodInfo = target.GetType().GetMethods(BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).
+            First(Function(x) x.Name = name AndAlso x.GetParameters().Length = args.Length)
+        Try
+            Return m.Invoke(target, args)
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+    ''' <summary>Clicks a button as a user does: its tab pages are brought to the front first.</summary>
+    Public Shared Sub Click(button As Button)
+        Dim c As Control = button
+        While c IsNot Nothing
+            Dim page = TryCast(c, TabPage)
+            If page IsNot Nothing Then DirectCast(page.Parent, TabControl).SelectedTab = page
+            c = c.Parent
+        End While
+        Pump(50)
+        button.PerformClick()
+    End Sub
+
+    ''' <summary>Answers the next message box with the button of that text, as a user would.</summary>
+    Public Shared Sub Answer(buttonText As String)
+        Dim t As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each open As Form In Application.OpenForms
+                                   If TypeOf open Is Form1 Then Continue For
+                                   Dim b = FindButton(open, buttonText)
+                                   If b IsNot Nothing Then
+                                       t.Stop()
+                                       b.PerformClick()
+                                       Return
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    Private Shared Function FindButton(parent As Control, text As String) As Button
+        For Each c As Control In parent.Controls
+            If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = text Then Return DirectCast(c, Button)
+            Dim inner = FindButton(c, text)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+End Class
