@@ -18,7 +18,7 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute(),
-         Global.System.Configuration.DefaultSettingValueAttribute("900, 560")>
+         Global.System.Configuration.DefaultSettingValueAttribute("1050, 610")>
         Public Property mySize() As Global.System.Drawing.Size
             Get
                 Return CType(Me("mySize"), Global.System.Drawing.Size)

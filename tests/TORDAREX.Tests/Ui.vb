@@ -56,6 +56,11 @@ Public NotInheritable Class Ui
         Pump()
         If Assembly.GetEntryAssembly() IsNot GetType(Form1).Assembly Then
             SetField(f, "executing_assembly", GetType(Form1).Assembly)
+            ' The mappings as the form declares them (100 and 200), before the first read resized them.
+            For Each mappings In {"PropertyMappings", "LibraryMappings"}
+                Dim kind As Type = GetField(f, mappings).GetType().GetElementType()
+                SetField(f, mappings, Array.CreateInstance(kind, If(mappings = "PropertyMappings", 101, 201)))
+            Next
             Invoke(f, "newFITSList")
             f.MessageTextBox.Text = ""
         End If
