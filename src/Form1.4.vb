@@ -55,6 +55,7 @@ Partial Public Class Form1
             currentFileIndex = atIndex
             If reloadHeader Then
                 LoadProgress(True)
+                resetkeywords()
                 ' LoadProgress(True) and LoadProgress(False) bracket the slow header read.
                 LoadValuesForDisplay(fd(atIndex).fullFileName, atIndex)
                 LoadProgress(False)

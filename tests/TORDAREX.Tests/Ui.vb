@@ -86,6 +86,25 @@ Public NotInheritable Class Ui
         End Try
     End Function
 
+    ''' <summary>Loads files as when they are named on the command line.</summary>
+    Public Shared Sub Load(f As Form1, ParamArray files() As String)
+        f.loadFromCommandLine(New ObjectModel.ReadOnlyCollection(Of String)(files), 0)
+        Pump()
+    End Sub
+
+    ''' <summary>Picks an entry of a combo box as a user does: SelectionChangeCommitted follows.</summary>
+    Public Shared Sub Pick(combo As ComboBox, text As String)
+        combo.SelectedIndex = combo.Items.IndexOf(text)
+        GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(combo, {EventArgs.Empty})
+        Pump()
+    End Sub
+
+    ''' <summary>Selects a row of a list as a click does.</summary>
+    Public Shared Sub Choose(list As ListView, row As Integer)
+        list.Items(row).Selected = True
+        Pump()
+    End Sub
+
     ''' <summary>Clicks a button as a user does: its tab pages are brought to the front first.</summary>
     Public Shared Sub Click(button As Button)
         Dim c As Control = button
