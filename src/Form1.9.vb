@@ -112,8 +112,8 @@ Partial Public Class Form1
                 Dim vMax As Single
                 Dim FitFloat As Double
                 Try
-                    If Not String.IsNullOrWhiteSpace(fdt(libind).Min) Then vMin = fdt(libind).Min Else fce.Minimum = -9999999.9999999
-                    If Not String.IsNullOrWhiteSpace(fdt(libind).Max) Then vMax = fdt(libind).Max Else fce.Maximum = 9999999.9999999
+                    If Not String.IsNullOrWhiteSpace(fdt(libind).Min) Then vMin = fdt(libind).Min Else vMin = -9999999.9999999
+                    If Not String.IsNullOrWhiteSpace(fdt(libind).Max) Then vMax = fdt(libind).Max Else vMax = 9999999.9999999
                 Catch ex As Exception
                     fce.Minimum = -9999999.9999999
                     fce.Maximum = 9999999.9999999
@@ -159,7 +159,7 @@ Partial Public Class Form1
                 Dim FitUInt As UInt32 = CType(EditString, UInteger)
                 Try
                     If Not String.IsNullOrWhiteSpace(fdt(libind).Min) Then vMin = fdt(libind).Min Else uiud.Minimum = 0
-                    If Not String.IsNullOrWhiteSpace(fdt(libind).Max) Then vMax = fdt(libind).Max Else uiud.Maximum = 999999
+                    If Not String.IsNullOrWhiteSpace(fdt(libind).Max) Then vMax = fdt(libind).Max Else vMax = 999999
                 Catch ex As Exception
                     uiud.Minimum = 0
                     uiud.Maximum = 999999
@@ -183,8 +183,8 @@ Partial Public Class Form1
                 Dim vMax As Int32
                 Dim FitUInt As Int32 = CType(EditString, Int32)
                 Try
-                    If Not String.IsNullOrWhiteSpace(fdt(libind).Min) Then vMin = fdt(libind).Min Else uiud.Minimum = -999999
-                    If Not String.IsNullOrWhiteSpace(fdt(libind).Max) Then vMax = fdt(libind).Max Else uiud.Maximum = 999999
+                    If Not String.IsNullOrWhiteSpace(fdt(libind).Min) Then vMin = fdt(libind).Min Else vMin = -999999
+                    If Not String.IsNullOrWhiteSpace(fdt(libind).Max) Then vMax = fdt(libind).Max Else vMax = 999999
                 Catch ex As Exception
                     uiud.Minimum = -99999
                     uiud.Maximum = 99999
@@ -540,6 +540,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub editvalolv_CellEditFinishing(sender As Object, e As CellEditEventArgs) Handles EditValOLV.CellEditFinishing
+        prepareEdit(ProcID.enteredValue)
         If HeaderValsOLV1.SelectedIndex >= 0 Then
         Else
         End If

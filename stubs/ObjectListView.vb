@@ -138,7 +138,6 @@ Namespace BrightIdeasSoftware
 
         Public Sub New()
             View = System.Windows.Forms.View.Details
-            Controls.Add(emptyLabel)
             AddHandler emptyLabel.DragEnter, Sub(s, e) OnDragEnter(e)
             AddHandler emptyLabel.DragOver, Sub(s, e) OnDragOver(e)
             AddHandler emptyLabel.DragDrop, Sub(s, e) OnDragDrop(e)
@@ -275,6 +274,8 @@ Namespace BrightIdeasSoftware
                 If map IsNot Nothing AndAlso i = 0 Then
                     it.ImageKey = AddImage(map, text)
                     text = ""
+                ElseIf col.CheckBoxes Then
+                    text = ""
                 End If
                 it.SubItems(i).Text = text
             Next
@@ -329,14 +330,19 @@ Namespace BrightIdeasSoftware
             If Not rebuilding Then MyBase.OnItemCheck(ice)
         End Sub
 
+        ''' <summary>The empty-list message is a child label, present only while the list is empty.</summary>
         Private Sub UpdateEmptyMessage()
+            If Items.Count > 0 OrElse String.IsNullOrEmpty(emptyLabel.Text) Then
+                Controls.Remove(emptyLabel)
+                Return
+            End If
             Dim top As Integer = If(HeaderStyle = ColumnHeaderStyle.None, 0, Font.Height + 8)
             emptyLabel.SetBounds(0, top, Math.Max(0, ClientSize.Width), Math.Max(0, ClientSize.Height - top))
             emptyLabel.Font = If(EmptyListMsgFont, Font)
             emptyLabel.ForeColor = Color.Gray
             emptyLabel.BackColor = BackColor
-            emptyLabel.Visible = Items.Count = 0 AndAlso Not String.IsNullOrEmpty(emptyLabel.Text)
-            If emptyLabel.Visible Then emptyLabel.BringToFront()
+            Controls.Add(emptyLabel)
+            emptyLabel.BringToFront()
         End Sub
 
         Protected Overrides Sub OnResize(e As EventArgs)
@@ -424,14 +430,19 @@ Namespace BrightIdeasSoftware
 #End Region
 
 #Region "Cells"
+        ''' <summary>The row under the point (any column) and the column index, or -1.</summary>
         Private Function CellAt(location As Point, ByRef item As ListViewItem) As Integer
-            item = GetItemAt(location.X, location.Y)
+            item = Nothing
+            For Each it As ListViewItem In Items
+                If location.Y >= it.Bounds.Top AndAlso location.Y < it.Bounds.Bottom Then item = it : Exit For
+            Next
             If item Is Nothing Then Return -1
             Dim left As Integer = item.Bounds.Left
             For i As Integer = 0 To Columns.Count - 1
                 If location.X >= left AndAlso location.X < left + Columns(i).Width Then Return i
                 left += Columns(i).Width
             Next
+            item = Nothing
             Return -1
         End Function
 
@@ -443,15 +454,25 @@ Namespace BrightIdeasSoftware
             Return New Rectangle(left, item.Bounds.Top, Columns(column).Width, item.Bounds.Height)
         End Function
 
-        Protected Overrides Sub OnMouseClick(e As MouseEventArgs)
-            MyBase.OnMouseClick(e)
+        Private downCell As Point = New Point(-1, -1)
+
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            MyBase.OnMouseDown(e)
             Dim item As ListViewItem = Nothing
             Dim column As Integer = CellAt(e.Location, item)
-            If item Is Nothing OrElse column < 0 Then Return
+            downCell = New Point(column, If(item Is Nothing, -1, item.Index))
+        End Sub
+
+        ''' <summary>A press and release on the same cell is a cell click, on any column.</summary>
+        Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            Dim item As ListViewItem = Nothing
+            Dim column As Integer = CellAt(e.Location, item)
+            If item Is Nothing OrElse column < 0 OrElse downCell <> New Point(column, item.Index) OrElse e.Button <> MouseButtons.Left Then Return
             Dim col = TryCast(Columns(column), OLVColumn)
             SelectedColumn = col
             RaiseEvent CellClick(Me, New CellClickEventArgs(item, column, col, e.Clicks))
-            If CellEditActivation = CellEditActivateMode.SingleClick AndAlso item.ListView Is Me Then StartCellEdit(item, column)
+            If CellEditActivation = CellEditActivateMode.SingleClick AndAlso item.ListView Is Me Then BeginInvoke(New Action(Sub() StartCellEdit(item, column)))
         End Sub
 
         Protected Overrides Sub OnMouseDoubleClick(e As MouseEventArgs)
@@ -710,13 +731,14 @@ Namespace BrightIdeasSoftware
     Public Class ToolTipControl
         Private ReadOnly tip As New ToolTip With {.OwnerDraw = True}
         Private maxWidth As Integer = 600
+        Private shownText As String = ""
         Public Property BackColor As Color = SystemColors.Info
         Public Property ForeColor As Color = SystemColors.InfoText
         Public Property Font As Font = Control.DefaultFont
         Public Property IsBalloon As Boolean
 
         Public Sub New()
-            AddHandler tip.Popup, Sub(s, e) e.ToolTipSize = Size.Ceiling(MeasureText(tip.GetToolTip(e.AssociatedControl))) + New Size(8, 6)
+            AddHandler tip.Popup, Sub(s, e) e.ToolTipSize = Size.Ceiling(MeasureText(shownText)) + New Size(8, 6)
             AddHandler tip.Draw, AddressOf DrawTip
         End Sub
 
@@ -739,6 +761,7 @@ Namespace BrightIdeasSoftware
 
         Friend Sub Show(text As String, owner As Control, location As Point)
             tip.IsBalloon = IsBalloon
+            shownText = text
             tip.Show(text, owner, location, 30000)
         End Sub
 

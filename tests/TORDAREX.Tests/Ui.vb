@@ -105,6 +105,36 @@ Public NotInheritable Class Ui
         Pump()
     End Sub
 
+    ''' <summary>Presses and releases the mouse on a cell of a list, as a click does.</summary>
+    Public Shared Sub ClickCell(list As ListView, row As Integer, column As Integer)
+        Dim x As Integer = list.Items(row).Bounds.Left + 4
+        For i As Integer = 0 To column - 1
+            x += list.Columns(i).Width
+        Next
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, x, list.Items(row).Bounds.Top + 3, 0)
+        For Each name In {"OnMouseDown", "OnMouseUp"}
+            GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {e})
+        Next
+        Pump()
+    End Sub
+
+    ''' <summary>Rests the pointer on a cell of a list until its tooltip is asked for.</summary>
+    Public Shared Sub Hover(list As ListView, row As Integer, column As Integer)
+        Dim x As Integer = list.Items(row).Bounds.Left + 4
+        For i As Integer = 0 To column - 1
+            x += list.Columns(i).Width
+        Next
+        GetType(Control).GetMethod("OnMouseMove", BindingFlags.NonPublic Or BindingFlags.Instance).
+            Invoke(list, {New MouseEventArgs(MouseButtons.None, 0, x, list.Items(row).Bounds.Top + 3, 0)})
+        Pump(700)
+    End Sub
+
+    ''' <summary>Presses a key in a control, as the keyboard does.</summary>
+    Public Shared Sub Press(c As Control, key As Keys)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New KeyEventArgs(key)})
+        Pump()
+    End Sub
+
     ''' <summary>Clicks a button as a user does: its tab pages are brought to the front first.</summary>
     Public Shared Sub Click(button As Button)
         Dim c As Control = button
