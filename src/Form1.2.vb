@@ -447,10 +447,10 @@ Partial Public Class Form1
     ' Extract just the filename from the full path.
     Function fileNameOnly(ByVal inFile As String) As String
         ' Example: in "C:\data\m31.fit" the last "\" is at 1-based position 8, and Substring(8)
-        ' gives "m31.fit". A name without a backslash is returned unchanged.
+        ' gives "m31.fit"; "/" separates the same way. A name without a separator is returned unchanged.
         Dim tmpResult As String = inFile, tmp As String = inFile
 
-        Dim loc As Integer = InStrRev(tmp, "\")
+        Dim loc As Integer = Math.Max(InStrRev(tmp, "\"), InStrRev(tmp, "/"))
         If tmp.Length > 0 And loc > 0 Then
             tmpResult = tmp.Substring(loc)
         End If
@@ -499,13 +499,13 @@ Partial Public Class Form1
 
     Public Function findFolder(inFolder As String) As Integer
         Dim mflen As Integer
-        ' return index of folder in fod() if the folder is loaded, otherwise -1
+        ' return index of folder in loadedFolderList if the folder is loaded, otherwise -1
 
         findFolder = -1
         If loadedFolderList IsNot Nothing Then
             mflen = loadedFolderList.Count - 1
             For i As Integer = 0 To mflen
-                If inFolder = fod(i).fullFolderName Then
+                If inFolder = loadedFolderList(i).loadedFolder Then
                     Return i
                 End If
             Next
@@ -555,10 +555,10 @@ Partial Public Class Form1
     Private Function TrimFolder(inFilePath As String) As String
         TrimFolder = inFilePath
         If inFilePath.Length > 0 Then
-            ' Keeps the trailing backslash: "C:\data\m31.fit" gives "C:\data\". A path without a
-            ' backslash gives "" because InStrRev returns 0. Trimming an already trimmed folder
-            ' returns it unchanged.
-            TrimFolder = inFilePath.Substring(0, InStrRev(inFilePath, "\"))
+            ' Keeps the trailing separator: "C:\data\m31.fit" gives "C:\data\", "/data/m31.fit" gives
+            ' "/data/". A path without a separator gives "" because InStrRev returns 0. Trimming an
+            ' already trimmed folder returns it unchanged.
+            TrimFolder = inFilePath.Substring(0, Math.Max(InStrRev(inFilePath, "\"), InStrRev(inFilePath, "/")))
         End If
     End Function
 

@@ -454,7 +454,6 @@ Partial Class Form1
         LoadFolders.TabIndex = 134
         LoadFolders.Text = "Folders"
         LoadFolders.UseVisualStyleBackColor = False
-        LoadFolders.Visible = False
         ' 
         ' fileCountMsg
         ' 
@@ -700,7 +699,7 @@ Partial Class Form1
         ' 
         ' OlvColumn1
         ' 
-        OlvColumn1.AspectName = "loadedFilename"
+        OlvColumn1.AspectName = "loadedFolder"
         OlvColumn1.AutoCompleteEditor = False
         OlvColumn1.AutoCompleteEditorMode = AutoCompleteMode.None
         OlvColumn1.CellPadding = Nothing

@@ -129,6 +129,16 @@ Public NotInheritable Class Ui
         Pump(700)
     End Sub
 
+    ''' <summary>Drops data on a control, as a drag from a file manager ends.</summary>
+    Public Shared Function Drop(target As Control, data As IDataObject) As DragDropEffects
+        Dim e As New DragEventArgs(data, 0, 10, 10, DragDropEffects.All, DragDropEffects.None)
+        For Each name In {"OnDragEnter", "OnDragDrop"}
+            GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {e})
+        Next
+        Pump()
+        Return e.Effect
+    End Function
+
     ''' <summary>Presses a key in a control, as the keyboard does.</summary>
     Public Shared Sub Press(c As Control, key As Keys)
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New KeyEventArgs(key)})
@@ -159,6 +169,23 @@ Public NotInheritable Class Ui
                                        b.PerformClick()
                                        Return
                                    End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    ''' <summary>Answers the next file dialog: the names typed in its File name box, then Open.</summary>
+    Public Shared Sub AnswerFiles(ParamArray paths() As String)
+        Dim t As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each open As Form In Application.OpenForms
+                                   Dim name = open.Controls.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox))
+                                   Dim ok = FindButton(open, "Open")
+                                   If name Is Nothing OrElse ok Is Nothing Then Continue For
+                                   t.Stop()
+                                   name.Text = String.Join(" ", paths.Select(Function(p) """" & p & """"))
+                                   ok.PerformClick()
+                                   Return
                                Next
                            End Sub
         t.Start()
