@@ -556,6 +556,7 @@ Partial Public Class Form1
     Public Sub updateLog(Msg As String, indent As Integer)
         Dim txtLine As String
         txtLine = String.Format(Now, "") + " " + Msg
+        F4W2Log.AddLogEntry(lastRunStats, LogF4W2Activity.LogTypes.isUpdate, txtLine, True, False)
     End Sub
 
     Public Sub displayMessage(inMsg As String, isQuestion As Boolean, flashText As Boolean)

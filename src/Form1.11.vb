@@ -560,7 +560,7 @@ Partial Public Class Form1
             Dim edataType As FITSdataType = EditEntryList(0).edataType
             Dim j As Integer
             prepareRemoveMod = -1
-            Dim eString As String = LTrim(RTrim(ekey & eValue & eComment))
+            Dim eString As String = LTrim(RTrim(ekey & singleFileHeader(HeaderValsOLV1.SelectedIndex).CardValue & eComment))
 
             '   See if there is an earlier update line matching this
             Dim j1 As Short = -1

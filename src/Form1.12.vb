@@ -327,7 +327,7 @@ Partial Public Class Form1
                 If newmodstring.Length > 0 Then
                     ' With Option Compare Text, StrComp ignores case. An Editor entry that differs
                     ' from the card only in letter case is refused as unchanged.
-                    If StrComp(hCardStr, newmodstring) <> 0 Then
+                    If StrComp(LTrim(RTrim(hCN + LTrim(RTrim(hCV)) + hCC)), newmodstring) <> 0 Then
                         Dim ndtype As FITSdataType = FITSdataType.isUnknown
 
                         If Not HeaderValsOLV1.SelectedIndex < 0 Then
