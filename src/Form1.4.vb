@@ -511,7 +511,7 @@ Handles ExplorerBrowser.ViewEnumerationComplete
 
         Try
             Me.BeginInvoke(New MethodInvoker(Sub()
-
+                                                 AnonymousMethod1(args)
 
                                              End Sub))
 

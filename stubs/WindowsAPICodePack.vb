@@ -43,8 +43,9 @@ Namespace Microsoft.WindowsAPICodePack.Shell
         Inherits ShellFileSystemFolder
         Implements IKnownFolder
 
+        ''' <summary>The folder on this machine; the home folder where it has none (no Desktop folder).</summary>
         Public Sub New(canonicalName As String, folder As Environment.SpecialFolder)
-            MyBase.New(Environment.GetFolderPath(folder))
+            MyBase.New(If(Directory.Exists(Environment.GetFolderPath(folder)), Environment.GetFolderPath(folder), Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)))
             Me.CanonicalName = canonicalName
         End Sub
 
@@ -246,7 +247,7 @@ Namespace Microsoft.WindowsAPICodePack.Controls.WindowsForms
 
         Public ReadOnly Property SelectedItems As IList(Of Shell.ShellObject)
             Get
-                Return (From it As ListViewItem In folderView.SelectedItems Select DirectCast(it.Tag, Shell.ShellObject)).ToList().AsReadOnly()
+                Return (From it As ListViewItem In folderView.SelectedItems Where shown.Contains(DirectCast(it.Tag, Shell.ShellObject)) Select DirectCast(it.Tag, Shell.ShellObject)).ToList().AsReadOnly()
             End Get
         End Property
 
@@ -292,6 +293,8 @@ Namespace Microsoft.WindowsAPICodePack.Controls.WindowsForms
             shown.Clear()
             folderView.BeginUpdate()
             folderView.Items.Clear()
+            Dim parent As DirectoryInfo = New DirectoryInfo(location.ParsingName).Parent
+            If parent IsNot Nothing Then folderView.Items.Add(New ListViewItem(New String() {"..", "Folder", ""}) With {.Tag = New Shell.ShellFileSystemFolder(parent.FullName)})
             Try
                 For Each d As String In Directory.GetDirectories(location.ParsingName).OrderBy(Function(x) x)
                     AddRow(New Shell.ShellFileSystemFolder(d), "Folder", Directory.GetLastWriteTime(d))
@@ -316,8 +319,10 @@ Namespace Microsoft.WindowsAPICodePack.Controls.WindowsForms
             RaiseEvent NavigationComplete(Me, New NavigationCompleteEventArgs With {.NewLocation = location})
         End Sub
 
+        ''' <summary>A double-click opens a folder, ".." the folder above.</summary>
         Private Sub OpenSelected(sender As Object, e As EventArgs)
-            Dim folder = TryCast(SelectedItems.FirstOrDefault(), Shell.ShellFileSystemFolder)
+            If folderView.SelectedItems.Count = 0 Then Return
+            Dim folder = TryCast(folderView.SelectedItems(0).Tag, Shell.ShellFileSystemFolder)
             If folder IsNot Nothing Then Navigate(folder)
         End Sub
 

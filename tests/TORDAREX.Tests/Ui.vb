@@ -71,6 +71,11 @@ Public NotInheritable Class Ui
         Return target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(target)
     End Function
 
+    ''' <summary>A control the form keeps private.</summary>
+    Public Shared Function Part(Of T)(target As Object, name As String) As T
+        Return DirectCast(target.GetType().GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target, Nothing), T)
+    End Function
+
     Public Shared Sub SetField(target As Object, name As String, value As Object)
         target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).SetValue(target, value)
     End Sub
