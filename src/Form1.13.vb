@@ -125,8 +125,8 @@ Partial Public Class Form1
         Try
             displayMessage("Checking for FITS4Win2 Updates. You will need your site Username and Password from the registration email to update", False, False)
             ' The system drive is the first two characters of the system directory, e.g.
-            ' "C:\Windows\system32" gives "C:".
-            Dim sysDrive = System.Environment.SystemDirectory.Substring(0, 2)
+            ' "C:\Windows\system32" gives "C:"; an empty system directory (Mono) gives "".
+            Dim sysDrive = Strings.Left(System.Environment.SystemDirectory, 2)
 
             ' Installed updaters are tried before local copies. The x64 local copy is used only
             ' when "Program Files (x86)" exists on the system drive. If no path exists, nothing
@@ -345,7 +345,7 @@ Partial Public Class Form1
         If Tools(CheckedListBoxTools.SelectedIndex).ToolStatus = "Y" Then
 
             Dim ToolPath As String = Tools(CheckedListBoxTools.SelectedIndex).ToolFile
-            Dim toolsPath = Path.GetDirectoryName(Assembly.GetExecutingAssembly().CodeBase)
+            Dim toolsPath = Path.GetDirectoryName(New Uri(Assembly.GetExecutingAssembly().CodeBase).LocalPath)
             ToolStatusRTB.Text = "Running Tool. Please Wait..."
 
             Dim toolProcess As Process = New Process()
@@ -353,10 +353,9 @@ Partial Public Class Form1
 
                 ' With UseShellExecute set to True, CreateNoWindow has no effect.
                 toolProcess.StartInfo.UseShellExecute = True
-                ' CodeBase is a file URI, so GetDirectoryName returns a path starting with
-                ' "file:\". Substring(6) strips those six characters, e.g. "file:\C:\App" becomes
-                ' "C:\App".
-                toolProcess.StartInfo.FileName() = toolsPath.Substring(6) & "\" & ToolPath
+                ' CodeBase is a file URI; its LocalPath is the program's own file, e.g. "C:\App\x.exe"
+                ' or "/opt/app/x.exe", so toolsPath is the program's folder on every system.
+                toolProcess.StartInfo.FileName() = toolsPath & "\" & ToolPath
                 toolProcess.StartInfo.CreateNoWindow = True
                 toolProcess.Start()
 

@@ -28,9 +28,19 @@ Public NotInheritable Class Ui
         ready.WaitOne()
     End Sub
 
+    ''' <summary>Runs a test body on the UI thread; a body left waiting on a window fails after two minutes.</summary>
     Public Shared Sub Run(body As Action)
         EnsureThread()
-        marshal.Invoke(body)
+        Dim result As IAsyncResult = marshal.BeginInvoke(body)
+        If Not result.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(2)) Then
+            marshal.BeginInvoke(New Action(Sub()
+                                               For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                                   If Not TypeOf open Is Form1 Then open.Close()
+                                               Next
+                                           End Sub))
+            Throw New TimeoutException("The test was left waiting on a window.")
+        End If
+        marshal.EndInvoke(result)
     End Sub
 
     ''' <summary>Lets queued events, timers and deferred list events run.</summary>
@@ -43,8 +53,9 @@ Public NotInheritable Class Ui
     End Sub
 
     ''' <summary>
-    ''' Opens the window as the program does. Under the test host the entry assembly is not the program,
-    ''' so its data files are read again from the program's own assembly, through its own reader.
+    ''' Opens the window as the program does. Under the test host the entry assembly and the startup
+    ''' folder are the host's, so the data files are read again from the program's own assembly,
+    ''' through its own reader, and the updaters beside the program are looked for beside it.
     ''' </summary>
     Public Shared Function Start(Optional resetSettings As Boolean = True) As Form1
         For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -63,6 +74,10 @@ Public NotInheritable Class Ui
             Next
             Invoke(f, "newFITSList")
             f.MessageTextBox.Text = ""
+            Dim programFolder As String = Path.GetDirectoryName(New Uri(GetType(Form1).Assembly.CodeBase).LocalPath)
+            For Each updater In GetType(Form1).GetFields().Where(Function(x) x.Name.StartsWith("updater"))
+                updater.SetValue(f, CStr(updater.GetValue(f)).Replace(Application.StartupPath, programFolder))
+            Next
         End If
         Return f
     End Function
