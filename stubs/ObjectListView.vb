@@ -782,13 +782,13 @@ Namespace BrightIdeasSoftware
         Public ReadOnly Property NewObjectCount As Integer
     End Class
 
-    Public Class CellClickEventArgs
+    ''' <summary>A cell of a list: its row item and column.</summary>
+    Public Class CellEventArgs
         Inherits EventArgs
-        Public Sub New(item As ListViewItem, columnIndex As Integer, column As OLVColumn, clickCount As Integer)
+        Public Sub New(item As ListViewItem, columnIndex As Integer, column As OLVColumn)
             Me.Item = item
             Me.ColumnIndex = columnIndex
             Me.Column = column
-            Me.ClickCount = clickCount
         End Sub
         Public ReadOnly Property Item As ListViewItem
         Public ReadOnly Property RowIndex As Integer
@@ -798,12 +798,20 @@ Namespace BrightIdeasSoftware
         End Property
         Public ReadOnly Property ColumnIndex As Integer
         Public ReadOnly Property Column As OLVColumn
-        Public ReadOnly Property ClickCount As Integer
         Public ReadOnly Property Model As Object
             Get
                 Return Item.Tag
             End Get
         End Property
+    End Class
+
+    Public Class CellClickEventArgs
+        Inherits CellEventArgs
+        Public Sub New(item As ListViewItem, columnIndex As Integer, column As OLVColumn, clickCount As Integer)
+            MyBase.New(item, columnIndex, column)
+            Me.ClickCount = clickCount
+        End Sub
+        Public ReadOnly Property ClickCount As Integer
     End Class
 
     Public Class CellEditEventArgs
@@ -828,26 +836,11 @@ Namespace BrightIdeasSoftware
     End Class
 
     Public Class ToolTipShowingEventArgs
-        Inherits EventArgs
+        Inherits CellEventArgs
         Public Sub New(item As ListViewItem, columnIndex As Integer, column As OLVColumn, toolTipControl As ToolTipControl)
-            Me.Item = item
-            Me.ColumnIndex = columnIndex
-            Me.Column = column
+            MyBase.New(item, columnIndex, column)
             Me.ToolTipControl = toolTipControl
         End Sub
-        Public ReadOnly Property Item As ListViewItem
-        Public ReadOnly Property RowIndex As Integer
-            Get
-                Return Item.Index
-            End Get
-        End Property
-        Public ReadOnly Property ColumnIndex As Integer
-        Public ReadOnly Property Column As OLVColumn
-        Public ReadOnly Property Model As Object
-            Get
-                Return Item.Tag
-            End Get
-        End Property
         Public ReadOnly Property ToolTipControl As ToolTipControl
         Public Property Text As String
     End Class

@@ -20,29 +20,55 @@ Public Class InstallationTests
                End Sub)
     End Sub
 
-    <Fact>
-    Public Sub VersionsComeFromTheRegistryAndAreReadAgainAfterAnUpdateCheck()
+    ''' <summary>Runs a test with these version values in the registry, where the installer keeps them.</summary>
+    Private Shared Sub WithVersions(values As Dictionary(Of String, String), test As Action)
         Using versions = Registry.CurrentUser.CreateSubKey("Software\Dorlenor\FITS4Win2\Versions")
-            versions.SetValue("TORDAREX", "1.2.3")
-            versions.SetValue("FITS4Win2", "is Not Installed")
-            versions.SetValue("FITSPropertyLibrary", "4.5")
+            For Each value In values
+                versions.SetValue(value.Key, value.Value)
+            Next
         End Using
         Try
-            Ui.Run(Sub()
-                       Dim f As Form1 = Ui.Start()
-                       Assert.Equal("1.2.3", f.CPVerTB.Text)
-                       Assert.Equal("4.5", f.LibVerTB.Text)
-                       Assert.Equal("Keyword Library v4.5", f.KeyWorldLibTitle.Text)
-                       Registry.CurrentUser.OpenSubKey("Software\Dorlenor\FITS4Win2\Versions", True).SetValue("TORDAREX", "1.2.4")
-                       Ui.Click(f.F4W2ChkBut)
-                       Assert.Equal("TORDAREX Update Check Complete", f.MessageTextBox.Text)
-                       Assert.Equal("1.2.4", f.CPVerTB.Text)
-                       Ui.Click(f.fits4win2ChkBut)
-                       Assert.Equal("FITS4Win2 Update Check Complete", f.MessageTextBox.Text)
-                   End Sub)
+            Ui.Run(test)
         Finally
             Registry.CurrentUser.DeleteSubKeyTree("Software\Dorlenor")
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub VersionsComeFromTheRegistryAndAreReadAgainAfterAnUpdateCheck()
+        WithVersions(New Dictionary(Of String, String) From {{"TORDAREX", "1.2.3"}, {"FITS4Win2", "is Not Installed"}, {"FITSPropertyLibrary", "4.5"}},
+                     Sub()
+                         Dim f As Form1 = Ui.Start()
+                         Assert.Equal("1.2.3", f.CPVerTB.Text)
+                         Assert.Equal("4.5", f.LibVerTB.Text)
+                         Assert.Equal("Keyword Library v4.5", f.KeyWorldLibTitle.Text)
+                         Registry.CurrentUser.OpenSubKey("Software\Dorlenor\FITS4Win2\Versions", True).SetValue("TORDAREX", "1.2.4")
+                         Ui.Click(f.F4W2ChkBut)
+                         Assert.Equal("TORDAREX Update Check Complete", f.MessageTextBox.Text)
+                         Assert.Equal("1.2.4", f.CPVerTB.Text)
+                         Ui.Click(f.fits4win2ChkBut)
+                         Assert.Equal("FITS4Win2 Update Check Complete", f.MessageTextBox.Text)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RegisteringIsRefusedByTheLicenceCheck()
+        ' With FITS4Win2 not installed the program offers registration; the licence check refuses the key.
+        WithVersions(New Dictionary(Of String, String) From {{"FITS4Win2", "is Not Installed"}},
+                     Sub()
+                         Dim f As Form1 = Ui.Start()
+                         f.RegNameTB.Text = "someone"
+                         Ui.Click(f.RegEntryBut)
+                         Assert.Equal("", f.RegNameTB.Text)
+                         Assert.False(f.RegNameTB.ReadOnly)
+                         Ui.Click(f.RegNowBut)
+                         Assert.StartsWith("Enter your registration Name and Key", f.MessageTextBox2.Text)
+                         f.RegNameTB.Text = "A. User (00001)"
+                         f.RegCodeTB.Text = "ABCD-EFGH-IJKL"
+                         Ui.Click(f.RegNowBut)
+                         Assert.StartsWith("Registration Failure", f.MessageTextBox2.Text)
+                         Assert.DoesNotContain("Registered to", f.ShortRegName.Text)
+                     End Sub)
     End Sub
 
     <Fact>
@@ -59,23 +85,6 @@ Public Class InstallationTests
                    End Sub)
         Finally
             Directory.Delete(folder, True)
-        End Try
-        ' New License clears and unlocks the fields; Register Now asks for both.
-        Using versions = Registry.CurrentUser.CreateSubKey("Software\Dorlenor\FITS4Win2\Versions")
-            versions.SetValue("FITS4Win2", "is Not Installed")
-        End Using
-        Try
-            Ui.Run(Sub()
-                       Dim f As Form1 = Ui.Start()
-                       f.RegNameTB.Text = "someone"
-                       Ui.Click(f.RegEntryBut)
-                       Assert.Equal("", f.RegNameTB.Text)
-                       Assert.False(f.RegNameTB.ReadOnly)
-                       Ui.Click(f.RegNowBut)
-                       Assert.StartsWith("Enter your registration Name and Key", f.MessageTextBox2.Text)
-                   End Sub)
-        Finally
-            Registry.CurrentUser.DeleteSubKeyTree("Software\Dorlenor")
         End Try
     End Sub
 

@@ -7,11 +7,7 @@ Public Class LibraryTests
         Return Fits.Write(Path.Combine(Fits.Folder(), "m31.fits"), cards)
     End Function
 
-    Private Shared Function Row(f As Form1, keyword As String) As Integer
-        Return f.HeaderValsOLV1.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text.Trim() = keyword).Index
-    End Function
-
-    Private Shared Function Editor(f As Form1) As Object
+    Private Shared Function EditorEntry(f As Form1) As Object
         Return DirectCast(Ui.GetField(f, "EditEntryList"), IList)(0)
     End Function
 
@@ -21,18 +17,18 @@ Public Class LibraryTests
                    Dim f As Form1 = Ui.Start()
                    Ui.Load(f, Header(Fits.Card("OBJECT", "'M31'"), Fits.Card("EXPTIME", "120.0", "seconds")))
                    Ui.Pick(f.NewLibKeywordCombo, "EXPTIME")
-                   Assert.Equal(Row(f, "EXPTIME"), f.HeaderValsOLV1.SelectedIndex)
+                   Assert.Equal(Ui.Row(f, "EXPTIME"), f.HeaderValsOLV1.SelectedIndex)
                    Assert.Equal("Exposure Time", f.NewKeywordPropertyCombo.Text)
                    Assert.True(f.HeaderMatchLight.Visible)
                    Assert.True(f.MatchingLight.Visible)
-                   Assert.Equal("EXPTIME", CallByName(Editor(f), "eKeyword", CallType.Get))
+                   Assert.Equal("EXPTIME", CallByName(EditorEntry(f), "eKeyword", CallType.Get))
                    Assert.Equal("EXPTIME", f.EditValOLV.Items(0).SubItems(1).Text)
                    Assert.Contains("Duration of the exposure", DirectCast(Ui.GetField(f, "toolTip1"), ToolTip).GetToolTip(f.NewLibKeywordCombo))
 
                    Ui.Pick(f.NewLibKeywordCombo, "FILTER")
                    Assert.True(f.HeaderNoMatchLight.Visible)
                    Assert.False(f.HeaderMatchLight.Visible)
-                   Assert.Equal("FILTER", CallByName(Editor(f), "eKeyword", CallType.Get))
+                   Assert.Equal("FILTER", CallByName(EditorEntry(f), "eKeyword", CallType.Get))
                End Sub)
     End Sub
 
@@ -42,7 +38,7 @@ Public Class LibraryTests
                    Dim f As Form1 = Ui.Start()
                    Ui.Load(f, Header(Fits.Card("EXPOSURE", "60.0", "seconds")))
                    Ui.Pick(f.NewLibKeywordCombo, "EXPTIME")
-                   Assert.Equal(Row(f, "EXPOSURE"), f.HeaderValsOLV1.SelectedIndex)
+                   Assert.Equal(Ui.Row(f, "EXPOSURE"), f.HeaderValsOLV1.SelectedIndex)
                    Assert.True(f.HeaderAliasLight.Visible)
                    Assert.False(f.HeaderNoMatchLight.Visible)
                End Sub)
@@ -55,9 +51,9 @@ Public Class LibraryTests
                    Ui.Load(f, Header(Fits.Card("OBJECT", "'M31'"), Fits.Card("EXPTIME", "120.0")))
                    Ui.Pick(f.NewKeywordPropertyCombo, "Object Name")
                    Assert.Equal("OBJECT", f.NewLibKeywordCombo.Text)
-                   Assert.Equal(Row(f, "OBJECT"), f.HeaderValsOLV1.SelectedIndex)
+                   Assert.Equal(Ui.Row(f, "OBJECT"), f.HeaderValsOLV1.SelectedIndex)
                    Assert.True(f.HeaderMatchLight.Visible)
-                   Assert.Equal("OBJECT", CallByName(Editor(f), "eKeyword", CallType.Get))
+                   Assert.Equal("OBJECT", CallByName(EditorEntry(f), "eKeyword", CallType.Get))
                End Sub)
     End Sub
 
@@ -67,20 +63,20 @@ Public Class LibraryTests
                    Dim f As Form1 = Ui.Start()
                    Ui.Load(f, Header(Fits.Card("MYKEY", "'abc'"), Fits.Card("EXPOSURE", "60.0")))
                    ' A keyword the library does not know matches entry 0 and is edited as plain text.
-                   Ui.Choose(f.HeaderValsOLV1, Row(f, "MYKEY"))
+                   Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "MYKEY"))
                    Assert.Equal(0, f.NewLibKeywordCombo.SelectedIndex)
                    Assert.True(f.HeaderNoMatchLight.Visible)
                    Assert.True(f.NotMatchingLight.Visible)
                    Assert.Equal(BrightIdeasSoftware.ObjectListView.CellEditActivateMode.SingleClick, f.EditValOLV.CellEditActivation)
                    ' A synonym is followed to the property of its base keyword.
-                   Ui.Choose(f.HeaderValsOLV1, Row(f, "EXPOSURE"))
+                   Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "EXPOSURE"))
                    Assert.Equal("EXPOSURE", f.NewLibKeywordCombo.Text)
                    Assert.Equal("Exposure Time", f.NewKeywordPropertyCombo.Text)
                    Assert.True(f.AliasMatchingLight.Visible)
                    ' A keyword the library does not let be edited reaches the Editor locked.
-                   Ui.Choose(f.HeaderValsOLV1, Row(f, "BITPIX"))
-                   Assert.Equal("BITPIX", CStr(CallByName(Editor(f), "eKeyword", CallType.Get)).Trim())
-                   Assert.Equal(Form1.editedValueStatus.isLocked, CallByName(Editor(f), "GeteStatus", CallType.Method))
+                   Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "BITPIX"))
+                   Assert.Equal("BITPIX", CStr(CallByName(EditorEntry(f), "eKeyword", CallType.Get)).Trim())
+                   Assert.Equal(Form1.editedValueStatus.isLocked, CallByName(EditorEntry(f), "GeteStatus", CallType.Method))
                    Assert.Equal(BrightIdeasSoftware.ObjectListView.CellEditActivateMode.None, f.EditValOLV.CellEditActivation)
                End Sub)
     End Sub

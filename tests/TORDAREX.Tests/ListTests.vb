@@ -5,14 +5,6 @@ Imports TORDAREX
 ''' <summary>The file list, header list, Editor and Update Plan lists (J6, J7, J12, J17).</summary>
 Public Class ListTests
 
-    Private Shared Function Row(f As Form1, keyword As String) As Integer
-        Return f.HeaderValsOLV1.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text.Trim() = keyword).Index
-    End Function
-
-    Private Shared Function Editor(f As Form1) As Control
-        Return f.EditValOLV.Controls.Cast(Of Control)().Single(Function(c) Not TypeOf c Is Label)
-    End Function
-
     <Fact>
     Public Sub SelectingAFileShowsItsHeader()
         Ui.Run(Sub()
@@ -24,12 +16,12 @@ Public Class ListTests
                    Assert.Equal("Header Entries (6)", f.HeaderTab.Text)
                    Ui.Choose(f.FileListOLV, 1)
                    Assert.Equal("Header Entries (8)", f.HeaderTab.Text)
-                   Assert.Contains("'M42", f.HeaderValsOLV1.Items(Row(f, "OBJECT")).SubItems(2).Text)
+                   Assert.Contains("'M42", f.HeaderValsOLV1.Items(Ui.Row(f, "OBJECT")).SubItems(2).Text)
                    Assert.Equal("FILTER", f.HeaderValsOLV1.Items(6).SubItems(1).Text.Trim())
 
                    Dim tip As String = Nothing
                    AddHandler f.HeaderValsOLV1.CellToolTipShowing, Sub(s, e) tip = e.Text
-                   Ui.Hover(f.HeaderValsOLV1, Row(f, "EXPTIME"), 1)
+                   Ui.Hover(f.HeaderValsOLV1, Ui.Row(f, "EXPTIME"), 1)
                    Assert.Contains("b.fits - Line # 6", tip)
                    Assert.Contains("EXPTIME = ", tip)
                End Sub)
@@ -68,16 +60,16 @@ Public Class ListTests
                        {"OBJECT", GetType(TextBox)}, {"XBINNING", GetType(Form1.UintUpDownFW)}, {"BLANK", GetType(Form1.IntUpDownFW)},
                        {"CCD-TEMP", GetType(Form1.FloatCellEditorFW)}, {"DATE", GetType(DateTimePicker)}}
                    For Each kind In types
-                       Ui.Choose(f.HeaderValsOLV1, Row(f, kind.Key))
+                       Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, kind.Key))
                        Ui.ClickCell(f.EditValOLV, 0, 2)
-                       Assert.IsType(kind.Value, Editor(f))
-                       Ui.Press(Editor(f), Keys.Escape)
+                       Assert.IsType(kind.Value, Ui.Editor(f))
+                       Ui.Press(Ui.Editor(f), Keys.Escape)
                    Next
 
                    ' A real is edited within the library's Min and Max, and the entry shows as changed.
-                   Ui.Choose(f.HeaderValsOLV1, Row(f, "CCD-TEMP"))
+                   Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "CCD-TEMP"))
                    Ui.ClickCell(f.EditValOLV, 0, 2)
-                   Dim temp = DirectCast(Editor(f), Form1.FloatCellEditorFW)
+                   Dim temp = DirectCast(Ui.Editor(f), Form1.FloatCellEditorFW)
                    Assert.Equal(-100D, temp.Minimum)
                    Assert.Equal(50D, temp.Maximum)
                    Assert.Equal(-20.5, temp.Value)
@@ -88,16 +80,14 @@ Public Class ListTests
                    Assert.Equal("-15.25", f.EditValOLV.Items(0).SubItems(2).Text.Trim())
 
                    ' A number the library gives no range keeps its value in the editor.
-                   Ui.Choose(f.HeaderValsOLV1, Row(f, "BSCALE"))
+                   Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "BSCALE"))
                    Ui.ClickCell(f.EditValOLV, 0, 2)
-                   Assert.Equal(1.5, DirectCast(Editor(f), Form1.FloatCellEditorFW).Value)
-                   Ui.Press(Editor(f), Keys.Escape)
+                   Assert.Equal(1.5, DirectCast(Ui.Editor(f), Form1.FloatCellEditorFW).Value)
+                   Ui.Press(Ui.Editor(f), Keys.Escape)
 
                    ' A text value typed in the editor is taken on Enter.
-                   Ui.Choose(f.HeaderValsOLV1, Row(f, "OBJECT"))
-                   Ui.ClickCell(f.EditValOLV, 0, 2)
-                   Editor(f).Text = "'M42'"
-                   Ui.Press(Editor(f), Keys.Enter)
+                   Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "OBJECT"))
+                   Ui.EnterValue(f, "'M42'")
                    Assert.Equal("'M42'", f.EditValOLV.Items(0).SubItems(2).Text)
                    Assert.Equal("Changed", f.EditValOLV.Items(0).ImageKey)
                End Sub)
@@ -109,11 +99,9 @@ Public Class ListTests
                    Dim f As Form1 = Ui.Start()
                    Ui.Load(f, Fits.Write(Path.Combine(Fits.Folder(), "m31.fits"), Fits.Card("OBJECT", "'M31'"), Fits.Card("EXPTIME", "30.0")))
                    Ui.Pick(f.NewLibKeywordCombo, "FILTER")
-                   Ui.ClickCell(f.EditValOLV, 0, 2)
-                   Editor(f).Text = "'Red'"
-                   Ui.Press(Editor(f), Keys.Enter)
+                   Ui.EnterValue(f, "'Red'")
                    Ui.Click(f.PlanInsertBut)
-                   Ui.Choose(f.HeaderValsOLV1, Row(f, "OBJECT"))
+                   Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "OBJECT"))
                    Ui.Click(f.PlanDelBut)
 
                    Assert.Equal("Update Plan (2)", f.ViewUpdatesTab.Text)

@@ -4,22 +4,6 @@ Imports TORDAREX
 ''' <summary>Planning changes and applying them to the checked files (J13 to J20).</summary>
 Public Class PlanTests
 
-    Private Shared Function Row(f As Form1, keyword As String) As Integer
-        Return f.HeaderValsOLV1.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text.Trim() = keyword).Index
-    End Function
-
-    ''' <summary>Types a value into the Editor's value cell and presses Enter.</summary>
-    Private Shared Sub EnterValue(f As Form1, value As Object)
-        Ui.ClickCell(f.EditValOLV, 0, 2)
-        Dim editor As Control = f.EditValOLV.Controls.Cast(Of Control)().Single(Function(c) Not TypeOf c Is Label)
-        If TypeOf editor Is Form1.FloatCellEditorFW Then
-            DirectCast(editor, Form1.FloatCellEditorFW).Value = CDbl(value)
-        Else
-            editor.Text = CStr(value)
-        End If
-        Ui.Press(editor, Keys.Enter)
-    End Sub
-
     Private Shared Function Plan(f As Form1) As String()
         Return f.NewHeaderOLV.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(5).Text & " " & i.SubItems(1).Text.Trim()).ToArray()
     End Function
@@ -41,18 +25,18 @@ Public Class PlanTests
                    Ui.Load(f, m31)
                    ' Insert a library keyword with a value.
                    Ui.Pick(f.NewLibKeywordCombo, "TELESCOP")
-                   EnterValue(f, "'Scope'")
+                   Ui.EnterValue(f, "'Scope'")
                    Ui.Click(f.PlanInsertBut)
                    ' Modify the selected card.
-                   Ui.Choose(f.HeaderValsOLV1, Row(f, "OBJECT"))
-                   EnterValue(f, "'M42'")
+                   Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "OBJECT"))
+                   Ui.EnterValue(f, "'M42'")
                    Ui.Click(f.PlanUpdateBut)
                    ' Replace the value of a keyword.
-                   Ui.Choose(f.HeaderValsOLV1, Row(f, "EXPTIME"))
-                   EnterValue(f, 60.5)
+                   Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "EXPTIME"))
+                   Ui.EnterValue(f, 60.5)
                    Ui.Click(f.PlanReplaceBut)
                    ' Delete a card.
-                   Ui.Choose(f.HeaderValsOLV1, Row(f, "FILTER"))
+                   Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "FILTER"))
                    Ui.Click(f.PlanDelBut)
                    Assert.Equal({"Insert TELESCOP", "Modify OBJECT", "Replace EXPTIME", "Delete FILTER"}, Plan(f))
 
@@ -90,7 +74,7 @@ Public Class PlanTests
                         Fits.Card("OBJECT", "'M31'", "target"), Fits.Card("DATE", "'2024-05-06'", "written")))
                    ' Replace needs a selected card.
                    Ui.Pick(f.NewLibKeywordCombo, "FILTER")
-                   EnterValue(f, "'Red'")
+                   Ui.EnterValue(f, "'Red'")
                    Ui.Click(f.PlanReplaceBut)
                    Assert.Equal("Cannot Replace. No target record selected in Header.", f.MessageTextBox.Text)
                    ' Insert needs a value and takes each entry once.
@@ -105,19 +89,19 @@ Public Class PlanTests
                    Ui.Click(f.PlanInsertBut)
                    Assert.Equal("Cannot Insert Locked Keyword", f.MessageTextBox.Text)
                    ' Modify needs the card's own keyword and a changed value.
-                   Ui.Choose(f.HeaderValsOLV1, Row(f, "OBJECT"))
+                   Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "OBJECT"))
                    Ui.Click(f.PlanUpdateBut)
                    Assert.StartsWith("Update requires Editor data and header data to be different", f.MessageTextBox.Text)
                    Ui.Pick(f.NewLibKeywordCombo, "OBSERVER")
-                   EnterValue(f, "'Me'")
+                   Ui.EnterValue(f, "'Me'")
                    Ui.Click(f.PlanUpdateBut)
                    Assert.StartsWith("Cannot plan Update. Header keyword and editor keyword are different.", f.MessageTextBox.Text)
                    ' Delete follows the library and takes each card once.
-                   Ui.Choose(f.HeaderValsOLV1, Row(f, "DATE"))
+                   Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "DATE"))
                    Ui.Click(f.PlanDelBut)
                    Assert.StartsWith("DATE", f.MessageTextBox.Text)
                    Assert.EndsWith("cannot be deleted according to Library. ", f.MessageTextBox.Text)
-                   Ui.Choose(f.HeaderValsOLV1, Row(f, "OBJECT"))
+                   Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "OBJECT"))
                    Ui.Click(f.PlanDelBut)
                    Ui.Click(f.PlanDelBut)
                    Assert.Equal(" Matching deletion already exists in Update Plan. Not added.", f.MessageTextBox.Text)
@@ -146,8 +130,8 @@ Public Class PlanTests
                    Assert.Equal(outDir & "/", f.TBFolderOut.Text)
 
                    Ui.Choose(f.FileListOLV, 0)
-                   Ui.Choose(f.HeaderValsOLV1, Row(f, "OBJECT"))
-                   EnterValue(f, "'M42'")
+                   Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "OBJECT"))
+                   Ui.EnterValue(f, "'M42'")
                    Ui.Click(f.PlanUpdateBut)
                    Ui.Click(f.AllButton)
                    f.SaveAllCB.Checked = True
@@ -181,11 +165,11 @@ Public Class PlanTests
                    Dim exact As String = Fits.Write(Path.Combine(dir, "exact.fits"), Fits.Card("OBJECT", "'M31'", "target"))
                    Ui.Load(f, full, twoBlocks, exact)
                    Ui.Choose(f.FileListOLV, 2)
-                   Ui.Choose(f.HeaderValsOLV1, Row(f, "OBJECT"))
-                   EnterValue(f, "'M42'")
+                   Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "OBJECT"))
+                   Ui.EnterValue(f, "'M42'")
                    Ui.Click(f.PlanUpdateBut)
                    Ui.Pick(f.NewLibKeywordCombo, "FILTER")
-                   EnterValue(f, "'Red'")
+                   Ui.EnterValue(f, "'Red'")
                    Ui.Click(f.PlanInsertBut)
                    Ui.Choose(f.FileListOLV, 1)
                    Ui.Choose(f.HeaderValsOLV1, 4)
@@ -216,7 +200,7 @@ Public Class PlanTests
                    If File.Exists(logFile) Then File.Delete(logFile)
                    Ui.Load(f, Fits.Write(Path.Combine(Fits.Folder(), "m31.fits"), Fits.Card("OBJECT", "'M31'")))
                    Ui.Pick(f.NewLibKeywordCombo, "FILTER")
-                   EnterValue(f, "'Red'")
+                   Ui.EnterValue(f, "'Red'")
                    Ui.Click(f.PlanInsertBut)
                    Ui.Click(f.AllButton)
                    f.OverWriteCB.Checked = True
@@ -244,7 +228,7 @@ Public Class PlanTests
                    Dim b As String = Fits.Write(Path.Combine(dir, "b.fits"), Fits.Card("OBJECT", "'M1'"))
                    Ui.Load(f, a, b)
                    Ui.Pick(f.NewLibKeywordCombo, "FILTER")
-                   EnterValue(f, "'Red'")
+                   Ui.EnterValue(f, "'Red'")
                    Ui.Click(f.PlanInsertBut)
                    Ui.Click(f.AllButton)
                    f.OverWriteCB.Checked = True

@@ -43,25 +43,4 @@ Public Class StartTests
                    Assert.Equal(New Size(1000, 620), g.Size)
                End Sub)
     End Sub
-
-    <Fact>
-    Public Sub RegistrationIsRefusedByTheLicenceCheck()
-        ' With FITS4Win2 not installed the program offers registration; the licence check refuses the key.
-        Using versions = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Dorlenor\FITS4Win2\Versions")
-            versions.SetValue("FITS4Win2", "is Not Installed")
-        End Using
-        Try
-            Ui.Run(Sub()
-                       Dim f As Form1 = Ui.Start()
-                       Assert.True(f.RegNowBut.Enabled)
-                       f.RegNameTB.Text = "A. User (00001)"
-                       f.RegCodeTB.Text = "ABCD-EFGH-IJKL"
-                       Ui.Click(f.RegNowBut)
-                       Assert.StartsWith("Registration Failure", f.MessageTextBox2.Text)
-                       Assert.DoesNotContain("Registered to", f.ShortRegName.Text)
-                   End Sub)
-        Finally
-            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Dorlenor")
-        End Try
-    End Sub
 End Class

@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.Reflection
 Imports System.Threading
 Imports TORDAREX
@@ -125,13 +126,19 @@ Public NotInheritable Class Ui
         Pump()
     End Sub
 
-    ''' <summary>Presses and releases the mouse on a cell of a list, as a click does.</summary>
-    Public Shared Sub ClickCell(list As ListView, row As Integer, column As Integer)
+    ''' <summary>A point inside a cell of a list.</summary>
+    Private Shared Function CellPoint(list As ListView, row As Integer, column As Integer) As Point
         Dim x As Integer = list.Items(row).Bounds.Left + 4
         For i As Integer = 0 To column - 1
             x += list.Columns(i).Width
         Next
-        Dim e As New MouseEventArgs(MouseButtons.Left, 1, x, list.Items(row).Bounds.Top + 3, 0)
+        Return New Point(x, list.Items(row).Bounds.Top + 3)
+    End Function
+
+    ''' <summary>Presses and releases the mouse on a cell of a list, as a click does.</summary>
+    Public Shared Sub ClickCell(list As ListView, row As Integer, column As Integer)
+        Dim at As Point = CellPoint(list, row, column)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, at.X, at.Y, 0)
         For Each name In {"OnMouseDown", "OnMouseUp"}
             GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {e})
         Next
@@ -140,13 +147,31 @@ Public NotInheritable Class Ui
 
     ''' <summary>Rests the pointer on a cell of a list until its tooltip is asked for.</summary>
     Public Shared Sub Hover(list As ListView, row As Integer, column As Integer)
-        Dim x As Integer = list.Items(row).Bounds.Left + 4
-        For i As Integer = 0 To column - 1
-            x += list.Columns(i).Width
-        Next
+        Dim at As Point = CellPoint(list, row, column)
         GetType(Control).GetMethod("OnMouseMove", BindingFlags.NonPublic Or BindingFlags.Instance).
-            Invoke(list, {New MouseEventArgs(MouseButtons.None, 0, x, list.Items(row).Bounds.Top + 3, 0)})
+            Invoke(list, {New MouseEventArgs(MouseButtons.None, 0, at.X, at.Y, 0)})
         Pump(700)
+    End Sub
+
+    ''' <summary>The header row of a keyword.</summary>
+    Public Shared Function Row(f As Form1, keyword As String) As Integer
+        Return f.HeaderValsOLV1.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text.Trim() = keyword).Index
+    End Function
+
+    ''' <summary>The editor control open on the Editor's cell.</summary>
+    Public Shared Function Editor(f As Form1) As Control
+        Return f.EditValOLV.Controls.Cast(Of Control)().Single(Function(c) Not TypeOf c Is Label)
+    End Function
+
+    ''' <summary>Types a value into the Editor's value cell and presses Enter.</summary>
+    Public Shared Sub EnterValue(f As Form1, value As Object)
+        ClickCell(f.EditValOLV, 0, 2)
+        If TypeOf Editor(f) Is Form1.FloatCellEditorFW Then
+            DirectCast(Editor(f), Form1.FloatCellEditorFW).Value = CDbl(value)
+        Else
+            Editor(f).Text = CStr(value)
+        End If
+        Press(Editor(f), Keys.Enter)
     End Sub
 
     ''' <summary>Drops data on a control, as a drag from a file manager ends.</summary>
