@@ -349,6 +349,12 @@ Namespace BrightIdeasSoftware
             MyBase.OnResize(e)
             UpdateEmptyMessage()
         End Sub
+
+        ''' <summary>Rows cleared straight through Items show the message too.</summary>
+        Protected Overrides Sub OnInvalidated(e As InvalidateEventArgs)
+            MyBase.OnInvalidated(e)
+            If (Items.Count = 0) <> (emptyLabel.Parent Is Me) AndAlso IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf UpdateEmptyMessage))
+        End Sub
 #End Region
 
 #Region "Selection"
