@@ -70,6 +70,7 @@ Public Class LibraryTests
                    Assert.Equal(BrightIdeasSoftware.ObjectListView.CellEditActivateMode.SingleClick, f.EditValOLV.CellEditActivation)
                    ' A synonym is followed to the property of its base keyword.
                    Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "EXPOSURE"))
+                   Assert.Equal("60.0", f.EditValOLV.Items(0).SubItems(2).Text)
                    Assert.Equal("EXPOSURE", f.NewLibKeywordCombo.Text)
                    Assert.Equal("Exposure Time", f.NewKeywordPropertyCombo.Text)
                    Assert.True(f.AliasMatchingLight.Visible)
