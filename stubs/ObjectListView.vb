@@ -103,15 +103,10 @@ Namespace BrightIdeasSoftware
         Public Enum CellEditActivateMode
             None
             SingleClick
-            DoubleClick
-            F2Only
         End Enum
 
         Public Enum ColumnSelectBehaviour
             None
-            InlineMenu
-            Submenu
-            ModelDialog
         End Enum
 
         Public Event SelectionChanged As EventHandler
@@ -125,7 +120,6 @@ Namespace BrightIdeasSoftware
         Public Event Dropped As EventHandler(Of OlvDropEventArgs)
 
         Private ReadOnly allCols As New List(Of OLVColumn)
-        Private ReadOnly decorations As New List(Of Object)
         Private ReadOnly emptyLabel As New Label With {.TextAlign = ContentAlignment.MiddleCenter, .AllowDrop = True}
         Private ReadOnly tipTimer As New Timer With {.Interval = 400}
         Private rebuilding As Boolean
@@ -207,8 +201,8 @@ Namespace BrightIdeasSoftware
             UpdateEmptyMessage()
         End Sub
 
+        ''' <summary>Decorations are look-only here.</summary>
         Public Sub AddDecoration(decoration As Object)
-            decorations.Add(decoration)
         End Sub
 
         Public Sub SetupSubItemCheckBoxes()
@@ -477,15 +471,8 @@ Namespace BrightIdeasSoftware
             If item Is Nothing OrElse column < 0 OrElse downCell <> New Point(column, item.Index) OrElse e.Button <> MouseButtons.Left Then Return
             Dim col = TryCast(Columns(column), OLVColumn)
             SelectedColumn = col
-            RaiseEvent CellClick(Me, New CellClickEventArgs(item, column, col, e.Clicks))
+            RaiseEvent CellClick(Me, New CellClickEventArgs(item))
             If CellEditActivation = CellEditActivateMode.SingleClick AndAlso item.ListView Is Me Then BeginInvoke(New Action(Sub() StartCellEdit(item, column)))
-        End Sub
-
-        Protected Overrides Sub OnMouseDoubleClick(e As MouseEventArgs)
-            MyBase.OnMouseDoubleClick(e)
-            Dim item As ListViewItem = Nothing
-            Dim column As Integer = CellAt(e.Location, item)
-            If item IsNot Nothing AndAlso column >= 0 AndAlso CellEditActivation = CellEditActivateMode.DoubleClick Then StartCellEdit(item, column)
         End Sub
 
         Public ReadOnly Property IsCellEditing As Boolean
@@ -503,7 +490,7 @@ Namespace BrightIdeasSoftware
             Dim bounds As Rectangle = CellBounds(item, column)
             Dim value As Object = col.GetValue(item.Tag)
             Dim defaultEditor As New TextBox With {.Text = If(value Is Nothing, "", value.ToString()), .Bounds = bounds}
-            Dim args As New CellEditEventArgs(col, defaultEditor, bounds, item, column) With {.Value = value}
+            Dim args As New CellEditEventArgs(col, defaultEditor, bounds, item) With {.Value = value}
             SelectedColumn = col
             RaiseEvent CellEditStarting(Me, args)
             If args.Cancel OrElse args.Control Is Nothing Then Return
@@ -615,7 +602,7 @@ Namespace BrightIdeasSoftware
             tipTimer.Stop()
             If tipCell.Y < 0 OrElse tipCell.Y >= Items.Count OrElse tipCell.X < 0 Then Return
             Dim item As ListViewItem = Items(tipCell.Y)
-            Dim args As New ToolTipShowingEventArgs(item, tipCell.X, TryCast(Columns(tipCell.X), OLVColumn), CellToolTip)
+            Dim args As New ToolTipShowingEventArgs(item, CellToolTip)
             RaiseEvent CellToolTipShowing(Me, args)
             If Not String.IsNullOrEmpty(args.Text) Then CellToolTip.Show(args.Text, Me, PointToClient(Cursor.Position) + New Size(12, 18))
         End Sub
@@ -703,15 +690,12 @@ Namespace BrightIdeasSoftware
     Public Class MultiImageRenderer
         Inherits BaseRenderer
         Public Property MaximumValue As Integer
-        Public Property MinimumValue As Integer
         Public Property MaxNumberImages As Integer
     End Class
 
     Public Class EditingCellBorderDecoration
         Public Sub New(useLightbox As Boolean)
-            Me.UseLightbox = useLightbox
         End Sub
-        Public Property UseLightbox As Boolean
     End Class
 
     Public Class RowBorderDecoration
@@ -788,13 +772,11 @@ Namespace BrightIdeasSoftware
         Public ReadOnly Property NewObjectCount As Integer
     End Class
 
-    ''' <summary>A cell of a list: its row item and column.</summary>
+    ''' <summary>A cell event of a list: the row it happened on.</summary>
     Public Class CellEventArgs
         Inherits EventArgs
-        Public Sub New(item As ListViewItem, columnIndex As Integer, column As OLVColumn)
+        Public Sub New(item As ListViewItem)
             Me.Item = item
-            Me.ColumnIndex = columnIndex
-            Me.Column = column
         End Sub
         Public ReadOnly Property Item As ListViewItem
         Public ReadOnly Property RowIndex As Integer
@@ -802,32 +784,22 @@ Namespace BrightIdeasSoftware
                 Return Item.Index
             End Get
         End Property
-        Public ReadOnly Property ColumnIndex As Integer
-        Public ReadOnly Property Column As OLVColumn
-        Public ReadOnly Property Model As Object
-            Get
-                Return Item.Tag
-            End Get
-        End Property
     End Class
 
     Public Class CellClickEventArgs
         Inherits CellEventArgs
-        Public Sub New(item As ListViewItem, columnIndex As Integer, column As OLVColumn, clickCount As Integer)
-            MyBase.New(item, columnIndex, column)
-            Me.ClickCount = clickCount
+        Public Sub New(item As ListViewItem)
+            MyBase.New(item)
         End Sub
-        Public ReadOnly Property ClickCount As Integer
     End Class
 
     Public Class CellEditEventArgs
         Inherits EventArgs
-        Public Sub New(column As OLVColumn, control As Control, cellBounds As Rectangle, item As ListViewItem, subItemIndex As Integer)
+        Public Sub New(column As OLVColumn, control As Control, cellBounds As Rectangle, item As ListViewItem)
             Me.Column = column
             Me.Control = control
             Me.CellBounds = cellBounds
             ListViewItem = item
-            Me.SubItemIndex = subItemIndex
             RowObject = item.Tag
         End Sub
         Public Property Cancel As Boolean
@@ -835,7 +807,6 @@ Namespace BrightIdeasSoftware
         Public ReadOnly Property Column As OLVColumn
         Public ReadOnly Property CellBounds As Rectangle
         Public ReadOnly Property ListViewItem As ListViewItem
-        Public ReadOnly Property SubItemIndex As Integer
         Public ReadOnly Property RowObject As Object
         Public Property Value As Object
         Public Property NewValue As Object
@@ -843,8 +814,8 @@ Namespace BrightIdeasSoftware
 
     Public Class ToolTipShowingEventArgs
         Inherits CellEventArgs
-        Public Sub New(item As ListViewItem, columnIndex As Integer, column As OLVColumn, toolTipControl As ToolTipControl)
-            MyBase.New(item, columnIndex, column)
+        Public Sub New(item As ListViewItem, toolTipControl As ToolTipControl)
+            MyBase.New(item)
             Me.ToolTipControl = toolTipControl
         End Sub
         Public ReadOnly Property ToolTipControl As ToolTipControl

@@ -77,20 +77,11 @@ End Namespace
 Namespace Microsoft.WindowsAPICodePack.Controls
     Public Enum ExplorerBrowserViewMode
         Auto
-        Content
         Details
-        Icon
-        List
-        SmallIcon
-        Thumbnail
-        ThumbStrip
-        Tile
     End Enum
 
     Public Enum PaneVisibilityState
         DoNotCare
-        Hide
-        Show
     End Enum
 
     Public Enum NavigationLogDirection
@@ -99,18 +90,7 @@ Namespace Microsoft.WindowsAPICodePack.Controls
     End Enum
 
     Public Class ExplorerBrowserContentOptions
-        Friend Changed As Action
-        Private mode As ExplorerBrowserViewMode = ExplorerBrowserViewMode.Details
-
-        Public Property ViewMode As ExplorerBrowserViewMode
-            Get
-                Return mode
-            End Get
-            Set(value As ExplorerBrowserViewMode)
-                mode = value
-                If Changed IsNot Nothing Then Changed()
-            End Set
-        End Property
+        Public Property ViewMode As ExplorerBrowserViewMode = ExplorerBrowserViewMode.Details
     End Class
 
     Public Class ExplorerBrowserPaneVisibility
@@ -139,7 +119,6 @@ Namespace Microsoft.WindowsAPICodePack.Controls
 
     Public Class NavigationPendingEventArgs
         Inherits EventArgs
-        Public Property PendingLocation As Shell.ShellObject
         Public Property Cancel As Boolean
     End Class
 
@@ -150,7 +129,6 @@ Namespace Microsoft.WindowsAPICodePack.Controls
 
     Public Class NavigationFailedEventArgs
         Inherits EventArgs
-        Public Property FailedLocation As Shell.ShellObject
     End Class
 
     ''' <summary>The folders visited, in order, and the one shown now.</summary>
@@ -228,7 +206,6 @@ Namespace Microsoft.WindowsAPICodePack.Controls.WindowsForms
             folderView.Columns.Add("Type", 90)
             folderView.Columns.Add("Modified", 140)
             Controls.Add(folderView)
-            ContentOptions.Changed = AddressOf ApplyViewMode
             AddHandler folderView.SelectedIndexChanged, Sub(s, e) RaiseEvent SelectionChanged(Me, EventArgs.Empty)
             AddHandler folderView.ItemActivate, AddressOf OpenSelected
             AddHandler folderView.ItemDrag, AddressOf DragSelected
@@ -251,19 +228,6 @@ Namespace Microsoft.WindowsAPICodePack.Controls.WindowsForms
             End Get
         End Property
 
-        Private Sub ApplyViewMode()
-            Select Case ContentOptions.ViewMode
-                Case ExplorerBrowserViewMode.Icon, ExplorerBrowserViewMode.Thumbnail, ExplorerBrowserViewMode.Tile
-                    folderView.View = System.Windows.Forms.View.LargeIcon
-                Case ExplorerBrowserViewMode.List
-                    folderView.View = System.Windows.Forms.View.List
-                Case ExplorerBrowserViewMode.SmallIcon
-                    folderView.View = System.Windows.Forms.View.SmallIcon
-                Case Else
-                    folderView.View = System.Windows.Forms.View.Details
-            End Select
-        End Sub
-
         ''' <summary>Shows the folder and adds it to the navigation log.</summary>
         Public Sub Navigate(shellObject As Shell.ShellObject)
             If ShowFolder(shellObject) Then NavigationLog.Add(shellObject) : Completed(shellObject)
@@ -283,11 +247,11 @@ Namespace Microsoft.WindowsAPICodePack.Controls.WindowsForms
         End Function
 
         Private Function ShowFolder(location As Shell.ShellObject) As Boolean
-            Dim pending As New NavigationPendingEventArgs With {.PendingLocation = location}
+            Dim pending As New NavigationPendingEventArgs
             RaiseEvent NavigationPending(Me, pending)
             If pending.Cancel Then Return False
             If location Is Nothing OrElse Not Directory.Exists(location.ParsingName) Then
-                RaiseEvent NavigationFailed(Me, New NavigationFailedEventArgs With {.FailedLocation = location})
+                RaiseEvent NavigationFailed(Me, New NavigationFailedEventArgs)
                 Return False
             End If
             shown.Clear()
