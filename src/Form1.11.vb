@@ -483,6 +483,7 @@ Partial Public Class Form1
         displayMessage("Loading Files. Please wait...", False, False)
         Dim CountTotal As Integer = 0
         Dim CountNotLoaded As Integer = 0
+        Dim lastLoaded As Integer = -1
         For Each filePath As String In fileList
             Dim ext As String = IO.Path.GetExtension(filePath).ToLower()
             If (Array.IndexOf(SupportedExtensions, ext) <> -1) Then
@@ -493,6 +494,7 @@ Partial Public Class Form1
                     Else
                         LoadOneFile(filePath) 'This should detect that the Append Button is checked, and do as required.
                     End If
+                    lastLoaded = CountTotal
 
                     displayMessage("Loaded: " & filePath, False, False)
                 End If
@@ -502,6 +504,8 @@ Partial Public Class Form1
             End If
             CountTotal += 1          'Update current index
         Next
+        ' Shows the last file the drop loaded when it was not the last one dropped.
+        If lastLoaded >= 0 And lastLoaded < fileList.Count - 1 Then LoadOneFile(fileList(lastLoaded))
         If CountTotal > 1 Then
             If CountNotLoaded > 0 Then
                 MessageTextBox.Text() = "Finished loading " & CStr(CountTotal - CountNotLoaded) & " files. " & CStr(CountNotLoaded) & " non FITS files ignored"

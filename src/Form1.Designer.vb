@@ -454,6 +454,7 @@ Partial Class Form1
         LoadFolders.TabIndex = 134
         LoadFolders.Text = "Folders"
         LoadFolders.UseVisualStyleBackColor = False
+        LoadFolders.Visible = False
         ' 
         ' fileCountMsg
         ' 

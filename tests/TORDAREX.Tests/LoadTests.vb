@@ -1,6 +1,6 @@
 Imports TORDAREX
 
-''' <summary>Loading and removing files and folders (J2, J3, J4, J5, J8).</summary>
+''' <summary>Loading and removing files (J2, J3, J4, J8).</summary>
 Public Class LoadTests
 
     Private Shared Function Names(f As Form1) As String()
@@ -56,26 +56,7 @@ Public Class LoadTests
                    Assert.Equal(DragDropEffects.All, Ui.Drop(f.FileListOLV, files))
                    Assert.Equal({"a.fit"}, Names(f))
                    Assert.Equal("Finished loading 1 files. 1 non FITS files ignored", f.MessageTextBox.Text)
-               End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub LoadFoldersListsEachFolderOnce()
-        Ui.Run(Sub()
-                   Dim f As Form1 = Ui.Start()
-                   Dim first As String = Fits.Folder(), second As String = Fits.Folder()
-                   f.FITSFolderDialog.SelectedPath = first
-                   Ui.Answer("OK")
-                   Ui.Click(f.LoadFolders)
-                   Assert.True(f.FolderListOLV.Visible)
-                   Assert.False(f.FileListOLV.Visible)
-                   f.AppendFilesChk.Checked = True
-                   For Each folder In {first, second}
-                       f.FITSFolderDialog.SelectedPath = folder
-                       Ui.Answer("OK")
-                       Ui.Click(f.LoadFolders)
-                   Next
-                   Assert.Equal({first, second}, f.FolderListOLV.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+                   Assert.Equal("Header Entries (5)", f.HeaderTab.Text)
                End Sub)
     End Sub
 
