@@ -556,7 +556,8 @@ Partial Public Class Form1
     Public Sub updateLog(Msg As String, indent As Integer)
         Dim txtLine As String
         txtLine = String.Format(Now, "") + " " + Msg
-        F4W2Log.AddLogEntry(lastRunStats, LogF4W2Activity.LogTypes.isUpdate, txtLine, True, False)
+        ' AddLogEntry stamps the entry itself; the raw cards in Msg end in a NUL.
+        F4W2Log.AddLogEntry(lastRunStats, LogF4W2Activity.LogTypes.isUpdate, Msg.Replace(vbNullChar, ""), True, False)
     End Sub
 
     Public Sub displayMessage(inMsg As String, isQuestion As Boolean, flashText As Boolean)

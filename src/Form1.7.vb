@@ -242,6 +242,7 @@ Partial Public Class Form1
             SaveButton.Visible = False
             SaveButton.Enabled = False
             CancelBut.Enabled = True
+            CancelBut.Location = SaveButton.Location
             CancelBut.Visible = True
         Else
             SaveButton.Visible = True

@@ -328,8 +328,8 @@ Partial Public Class Form1
         Dim strLine As String
         Dim bytesLine() As Byte = New Byte(80) {}    '1 header line = 80 chars
         ' Sized to the full header, so linesRead * 80 must not exceed headerSize. Slots after the
-        ' last record stay as zero bytes.
-        Dim bytesHdr() As Byte = New Byte(fd(fdIndex).headerSize - 1) {}
+        ' last record stay as spaces, as a FITS header block is filled.
+        Dim bytesHdr() As Byte = Enumerable.Repeat(CByte(32), fd(fdIndex).headerSize).ToArray()
 
         'Concatenate each header line into one long byte array
 

@@ -568,6 +568,8 @@ Namespace BrightIdeasSoftware
 
         ''' <summary>The Value an editor declares (spin and date editors), else its Text.</summary>
         Private Shared Function EditorValue(c As Control) As Object
+            ' A spin editor takes its typed text into Value first, as its own Enter does; Mono's Value may miss one typed key.
+            If TypeOf c Is UpDownBase Then GetType(UpDownBase).GetMethod("ValidateEditText", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, Nothing)
             Dim t As Type = c.GetType()
             While t IsNot Nothing AndAlso t IsNot GetType(Control)
                 Dim p As PropertyInfo = t.GetProperty("Value", BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)

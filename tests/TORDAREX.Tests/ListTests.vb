@@ -54,7 +54,7 @@ Public Class ListTests
         Ui.Run(Sub()
                    Dim f As Form1 = Ui.Start()
                    Ui.Load(f, Fits.Write(Path.Combine(Fits.Folder(), "m31.fits"),
-                                         Fits.Card("OBJECT", "'M31'"), Fits.Card("XBINNING", "2"), Fits.Card("BLANK", "-32768"),
+                                         Fits.Card("OBJECT", "'M31'"), Fits.Card("XBINNING", "1"), Fits.Card("BLANK", "-32768"),
                                          Fits.Card("CCD-TEMP", "-20.5"), Fits.Card("BSCALE", "1.5"), Fits.Card("DATE", "'2024-05-06'")))
                    Dim types As New Dictionary(Of String, Type) From {
                        {"OBJECT", GetType(TextBox)}, {"XBINNING", GetType(Form1.UintUpDownFW)}, {"BLANK", GetType(Form1.IntUpDownFW)},
@@ -84,6 +84,11 @@ Public Class ListTests
                    Ui.ClickCell(f.EditValOLV, 0, 2)
                    Assert.Equal(1.5, DirectCast(Ui.Editor(f), Form1.FloatCellEditorFW).Value)
                    Ui.Press(Ui.Editor(f), Keys.Escape)
+
+                   ' One digit typed over a spin editor standing at its lower limit is taken on Enter.
+                   Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "XBINNING"))
+                   Ui.EnterValue(f, 3)
+                   Assert.Equal("3", f.EditValOLV.Items(0).SubItems(2).Text.Trim())
 
                    ' A text value typed in the editor is taken on Enter.
                    Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, "OBJECT"))

@@ -52,6 +52,7 @@ Public Class PlanTests
                    Assert.StartsWith("END     ", cards(7))
                    Assert.Equal(8, cards.Count)
                    Assert.Equal(2880 + 5760, New FileInfo(m31).Length)
+                   Assert.Equal(New String(" "c, 2880 - 640), Encoding.ASCII.GetString(File.ReadAllBytes(m31), 640, 2880 - 640))
                    Assert.Equal(Fits.Data, DataOf(m31))
 
                    Dim log As String = String.Join(Environment.NewLine, f.LogLB.Items.Cast(Of String)())
@@ -208,10 +209,10 @@ Public Class PlanTests
                    Ui.Click(f.SaveButton)
                    Dim saved As String() = File.ReadAllLines(logFile)
                    Assert.Equal(f.LogLB.Items.Cast(Of String)().ToArray(), saved)
-                   Assert.Contains(saved, Function(l) l.Contains("Inserted: FILTER"))
+                   Assert.Contains(saved, Function(l) l.Contains(": Inserted: FILTER"))
 
                    Ui.Click(f.ClipCpyBut)
-                   Assert.Contains("Inserted: FILTER", Clipboard.GetText())
+                   Assert.Equal(String.Concat(saved.Select(Function(l) l & vbNewLine)), Clipboard.GetText())
                    f.LogLB.Items.Clear()
                    Ui.Click(f.ClipLoadBut)
                    Assert.Equal(saved, f.LogLB.Items.Cast(Of String)().ToArray())
@@ -232,11 +233,13 @@ Public Class PlanTests
                    Ui.Click(f.PlanInsertBut)
                    Ui.Click(f.AllButton)
                    f.OverWriteCB.Checked = True
-                   ' STOP is pressed while the first file is being processed.
+                   ' STOP, shown in START's place, is pressed while the first file is being processed.
+                   Dim stopAt As Drawing.Point
                    Dim t As New Windows.Forms.Timer With {.Interval = 1}
                    AddHandler t.Tick, Sub()
                                           If f.CancelBut.Visible AndAlso f.LogLB.Items.Cast(Of String)().Any(Function(l) l.Contains("Source File Check")) Then
                                               t.Stop()
+                                              stopAt = f.CancelBut.Location
                                               f.CancelBut.PerformClick()
                                           End If
                                       End Sub
@@ -244,6 +247,7 @@ Public Class PlanTests
                    Ui.Click(f.SaveButton)
                    Assert.Equal(7, Fits.Cards(a).Count)
                    Assert.Equal(6, Fits.Cards(b).Count)
+                   Assert.Equal(f.SaveButton.Location, stopAt)
                    Assert.Contains("Update Run Stopped by you, before completion.", f.LogLB.Items.Cast(Of String)().Select(Function(l) l.Substring(l.IndexOf(": ") + 2)))
                End Sub)
     End Sub
