@@ -336,6 +336,7 @@ Partial Public Class Form1
         loadedFolderList = New List(Of loadedFolders)
 
         Size = My.Settings.mySize
+        StartPosition = FormStartPosition.Manual
         Location = My.Settings.myLoc
         WindowState = My.Settings.myState
         AppendFilesChk.CheckState = My.Settings.addFiles

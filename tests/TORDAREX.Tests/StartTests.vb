@@ -30,6 +30,7 @@ Public Class StartTests
                    f.EditPlanCB.Checked = True
                    Assert.False(f.EditSaveCB.Checked)
                    f.Size = New Size(1000, 620)
+                   f.Location = New Point(300, 150)
                    f.Close()
 
                    Dim g As Form1 = Ui.Start(resetSettings:=False)
@@ -41,6 +42,7 @@ Public Class StartTests
                    Assert.True(g.EditPlanCB.Checked)
                    Assert.False(g.EditSaveCB.Checked)
                    Assert.Equal(New Size(1000, 620), g.Size)
+                   Assert.Equal(New Point(300, 150), g.Location)
                End Sub)
     End Sub
 End Class
