@@ -333,10 +333,13 @@ Partial Public Class Form1
             errvar = MessageBox.Show("Wipe all " & plancount & " Update Plan entries. Are you sure ? ", "TORDAREX - Delete Plan Entries", MessageBoxButtons.YesNo)
             If errvar = DialogResult.Yes Then
 
-                ' Only the view and modCount are reset here. UpdateList keeps its entries until
-                ' the next refreshChangeView.
+                ' The view, modCount and the planned counts of each kind are reset here.
+                ' UpdateList keeps its entries until the next refreshChangeView.
                 Me.NewHeaderOLV.Items.Clear()
                 modCount = 0
+                For Each modType In {ISCurrentlyTypes.fromLibrary, ISCurrentlyTypes.fromHeader, ISCurrentlyTypes.isDeletingSpecificRecord, ISCurrentlyTypes.IsDeletingAllKeyword, ISCurrentlyTypes.fromAny}
+                    updateModCounts(0, 0, modType)
+                Next
                 displayMessage("The Update Plan has been cleared.", False, False)
 
             Else

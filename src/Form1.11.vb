@@ -125,7 +125,7 @@ Partial Public Class Form1
         Dim i As Integer = 0
 
         Try
-            regKey = Registry.ClassesRoot.OpenSubKey("CLSID//{F9A460D6-CA3F-43E3-B6E1-4D1A4CA49CC4}//InprocServer32")
+            regKey = Registry.ClassesRoot.OpenSubKey("CLSID\{F9A460D6-CA3F-43E3-B6E1-4D1A4CA49CC4}\InprocServer32")
             If regKey IsNot Nothing Then
                 regValue = regKey.GetValue("").ToString()
                 F4W2reg = regValue
@@ -143,7 +143,7 @@ Partial Public Class Form1
                 End If
             End If
 
-            regKey = Registry.ClassesRoot.OpenSubKey("CLSID//{9EC6E444-50BC-4CC8-A5AB-F60B0AC5FAEE}//InprocServer32")
+            regKey = Registry.ClassesRoot.OpenSubKey("CLSID\{9EC6E444-50BC-4CC8-A5AB-F60B0AC5FAEE}\InprocServer32")
             If regKey IsNot Nothing Then
                 regValue = regKey.GetValue("").ToString()
                 WICreg = regValue
@@ -162,7 +162,7 @@ Partial Public Class Form1
             End If
 
             'HKEY_classes_ROOT\WOW6432Node\CLSID\{F9A460D6-CA3F-43E3-B6E1-4D1A4CA49CC4}\InProcServer32
-            regKey = Registry.ClassesRoot.OpenSubKey("Wow6432Node//CLSID//{F9A460D6-CA3F-43E3-B6E1-4D1A4CA49CC4}//InprocServer32")
+            regKey = Registry.ClassesRoot.OpenSubKey("Wow6432Node\CLSID\{F9A460D6-CA3F-43E3-B6E1-4D1A4CA49CC4}\InprocServer32")
             If regKey IsNot Nothing Then
                 regValue = regKey.GetValue("").ToString
                 F4W2reg_32 = regValue
@@ -459,8 +459,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_StartupNextInstance(sender As Object, e As Microsoft.VisualBasic.ApplicationServices.StartupNextInstanceEventArgs) Handles Me.StartupNextInstance
-        Dim FilePath As String = e.CommandLine(1)
-        Dim ssFile As String = e.CommandLine(1)
+        Dim FilePath As String = e.CommandLine(0)
+        Dim ssFile As String = e.CommandLine(0)
         If IO.File.Exists(FilePath) Then
             LoadOneFile(FilePath)
         End If

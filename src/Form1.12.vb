@@ -130,7 +130,7 @@ Partial Public Class Form1
     Private Sub NewHeaderKeyBut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlanInsertBut.Click
         'button will be used to insert the current library keyword, value and comment into the header.
 
-        If EditEntryList Is Nothing Or EditEntryList.Count < 1 Then
+        If EditEntryList Is Nothing OrElse EditEntryList.Count < 1 Then
             displayMessage("Nothing in Editor. Updates are based on the Editor data. Options: i) Click header, ii) Select from Keyword Library or Property List", True)
             Return
         End If
@@ -192,7 +192,7 @@ Partial Public Class Form1
 
     Private Sub UpdateBut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlanUpdateBut.Click
 
-        If EditEntryList Is Nothing Or EditEntryList.Count < 1 Then
+        If EditEntryList Is Nothing OrElse EditEntryList.Count < 1 Then
             displayMessage("Nothing in Editor. Updates are based on the Editor data. Options: i) Click header, ii) Select from Keyword Library or Property List", True)
             Return
         End If

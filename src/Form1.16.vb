@@ -590,12 +590,12 @@ End Class
                 newValue = "(" & LogState.logLoopCnt & ")  " & newValue
                 LogState.LogItemIdx += 1
             Else
-                ' Before any wrap, a continuation leaves LogItemIdx on the slot it just rewrote.
+                ' Before any wrap, only a new line adds to the count; the next entry goes to the
+                ' slot after the one just written.
                 If onNewLine Then
                     LogState.logItemCnt += 1
-                    LogState.LogItemIdx += 1
-                Else
                 End If
+                LogState.LogItemIdx += 1
             End If
 
 e_Error:
@@ -640,7 +640,7 @@ e_Error:
             End If
             ' Selecting the last item keeps the newest message in view.
             Form1.LogLB.SelectedIndex = Form1.LogLB.Items.Count - 1
-            Form1.LogLB.SelectedItem.ensurevisible()
+            Form1.LogLB.TopIndex = Form1.LogLB.SelectedIndex
             ' Pumps pending messages so the list and counters repaint while a batch keeps the UI
             ' thread busy. User input is handled here too, so handlers can run in the middle of a
             ' batch.

@@ -56,6 +56,7 @@ Partial Public Class Form1
     Dim HeaderSize As Integer = HeaderLineSize * 36
 
     Dim currentFileIndex As Integer = 0
+    Dim currentFolderIndex As Integer = 0
     Dim currentHeaderIndex As Integer = 0
     ''' <summary>
     ''' VB array bounds are upper indices: singleFileHeader has 81 entries, fd() and fod() have 601,

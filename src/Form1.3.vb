@@ -165,9 +165,10 @@ Partial Public Class Form1
                         ' property indexes into singleFileHeader(colIndex) and the back-links into
                         ' LibraryMappings and PropertyMappings.
                         classifyHeaderKeyword(singleFileHeader(colIndex).CardName, colIndex, tlibraryIndex, tkeywordIndex, fEditable)
-                        ' Keywords unknown to the library are always editable.
+                        ' Keywords unknown to the library are always editable, and of unknown type.
                         If tlibraryIndex < 0 Then
                             fEditable = True
+                            thisDataType = FITSdataType.isUnknown
                         Else
                             fEditable = (fdt(tlibraryIndex).IsEditable)
                             thisDataType = (fdt(tlibraryIndex).FDatatype)
@@ -659,11 +660,11 @@ Partial Public Class Form1
         decideToTrimValue = 0
         On Error Resume Next
         ' With no comment the result is always 1. With a comment it is 1 only when the value is
-        ' longer than 2 characters and the tail test matches; otherwise it stays 0.
+        ' longer than 2 characters and ends in a blank; otherwise it stays 0.
         If LTrim(RTrim(inComment)).Length > 0 Then
             ' Need room for value and blank and leading /
             If inValue.Length > 2 Then
-                If inValue.Substring(inValue.Length - 2) = " " Then
+                If inValue.Substring(inValue.Length - 1) = " " Then
                     decideToTrimValue = 1
                 End If
             End If

@@ -82,7 +82,7 @@ Partial Public Class Form1
             End If
 
             LoadFolderlistview(loadedFolderList)
-            currentFileIndex = atIndex
+            currentFolderIndex = atIndex
             If reloadFiles Then
                 LoadProgress(True)
 

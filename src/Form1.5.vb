@@ -618,7 +618,7 @@ Partial Public Class Form1
                 End If
             End If
             If lineCount > 0 Then
-                FormatStops2(RichTextBoxToolInfo.Text = Tools(0).ToolNote, "/r/n")
+                RichTextBoxToolInfo.Text = FormatStops2(Tools(0).ToolNote, "/r/n")
             End If
         Catch ex As Exception
             displayMessage(ex.Message, False, True)

@@ -453,7 +453,7 @@ Partial Public Class Form1
     ' given a keyword, look in the given file's header
     '. is the card-name used from either
     '. update table or from header table
-    Private Function findInFileHeader(keyword As String, whichOne As Integer, FirstKeyword As String) As Integer
+    Private Function findInFileHeader(keyword As String, whichOne As Integer, FirstKeyword As String, Optional hops As Integer = 0) As Integer
 
         Dim libindex As Integer = -1
         Try
@@ -480,10 +480,11 @@ Partial Public Class Form1
                             If Not String.IsNullOrEmpty(aliads) Then
                                 asString = RTrim(aliads)
                                 ' Stops the synonym chain when it leads back to the keyword the
-                                ' search started from; Exit Try leaves the result at -1. A chain
-                                ' that loops without returning to FirstKeyword is not caught here.
-                                If asString = FirstKeyword Then Exit Try
-                                ndxfound = findInFileHeader(asString, whichOne, FirstKeyword)
+                                ' search started from, or when it has taken more hops than the
+                                ' library has entries, which only a loop can; Exit Try leaves the
+                                ' result at -1.
+                                If asString = FirstKeyword Or hops >= fdt.Length Then Exit Try
+                                ndxfound = findInFileHeader(asString, whichOne, FirstKeyword, hops + 1)
                             End If
                         End If
                         ' Stays -1 when the dictionary entry has no synonym.

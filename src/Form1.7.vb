@@ -109,8 +109,9 @@ Partial Public Class Form1
                 Next
                 ' SAME_AS is followed only when no direct match was found, recurseLevel is not
                 ' negative, and the keyword asked for differs from firstKeyword. A chain that
-                ' leads back to firstKeyword stops there.
-                If findInPropertyList < 0 And recurseLevel >= 0 And originalKeyword <> firstKeyword Then
+                ' leads back to firstKeyword stops there, and one with more hops than the library
+                ' has entries, which can only be a loop, stops too.
+                If findInPropertyList < 0 And recurseLevel >= 0 And recurseLevel < fdt.Length And originalKeyword <> firstKeyword Then
                     Dim fl As Integer
                     fl = findKeywordInLibrary(inKeyword) ' Sets up default SAME_AS information
                     ' Library entry 0 is never treated as found, which matches the blank first
@@ -279,6 +280,7 @@ Partial Public Class Form1
             Try
                 If Not (AbortAll) Then
                     markProcessed = True
+                    SaveOverSource = False
                     lastRunStats.currentFile = J
                     ' CheckedIndices(J) is the index into fd. fd must follow the same order as the
                     ' list items.

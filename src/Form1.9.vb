@@ -98,7 +98,7 @@ Partial Public Class Form1
 
                 e.Control = newEditor
             ElseIf (inType = FITSdataType.isDate) Then
-                If EditString = Nothing Then EditString = Date.Today.ToString
+                If EditString = Nothing OrElse Not IsDate(EditString) Then EditString = Date.Today.ToString
                 Dim DTP As New DateTimePicker
                 DTP.Format = DateTimePickerFormat.Custom
                 DTP.CustomFormat = Me.DateFormat
@@ -155,8 +155,13 @@ Partial Public Class Form1
                 Dim uiud As New UintUpDownFW
                 Dim vMin As UInt32
                 Dim vMax As UInt32
-                ' EditString must hold a non-negative whole number here, or the conversion raises.
-                Dim FitUInt As UInt32 = CType(EditString, UInteger)
+                ' A negative or text value, which does not convert, starts the editor at the lower
+                ' bound.
+                Dim FitUInt As UInt32
+                Try
+                    FitUInt = CType(EditString, UInteger)
+                Catch ex As Exception
+                End Try
                 Try
                     If Not String.IsNullOrWhiteSpace(fdt(libind).Min) Then vMin = fdt(libind).Min Else uiud.Minimum = 0
                     If Not String.IsNullOrWhiteSpace(fdt(libind).Max) Then vMax = fdt(libind).Max Else vMax = 999999
@@ -181,7 +186,12 @@ Partial Public Class Form1
                 Dim uiud As New IntUpDownFW
                 Dim vMin As Int32
                 Dim vMax As Int32
-                Dim FitUInt As Int32 = CType(EditString, Int32)
+                ' A text value, which does not convert, starts the editor at 0 or the bound nearest it.
+                Dim FitUInt As Int32
+                Try
+                    FitUInt = CType(EditString, Int32)
+                Catch ex As Exception
+                End Try
                 Try
                     If Not String.IsNullOrWhiteSpace(fdt(libind).Min) Then vMin = fdt(libind).Min Else vMin = -999999
                     If Not String.IsNullOrWhiteSpace(fdt(libind).Max) Then vMax = fdt(libind).Max Else vMax = 999999

@@ -267,7 +267,7 @@ Partial Class Form1
         ' 
         FITSFileDialog.AddExtension = False
         FITSFileDialog.DefaultExt = "*.fts"
-        FITSFileDialog.Filter = "FITS files|*.fts,*.fit,*.fits"
+        FITSFileDialog.Filter = "FITS files|*.fts;*.fit;*.fits"
         FITSFileDialog.Multiselect = True
         ' 
         ' MainTab

@@ -8,6 +8,7 @@ Public Class InstallationTests
     Public Sub AnAvailableToolRunsAndAnUnavailableOneCannot()
         Ui.Run(Sub()
                    Dim f As Form1 = Ui.Start()
+                   Assert.StartsWith("Tools for FITS files.", f.RichTextBoxToolInfo.Text)
                    f.MainTab.SelectedTab = f.ToolTab
                    f.CheckedListBoxTools.SelectedIndex = 1
                    Assert.Contains("This Tool IS AVAILABLE for use", f.RichTextBoxToolInfo.Text)

@@ -95,6 +95,15 @@ Public Class ListTests
                    Ui.EnterValue(f, "'M42'")
                    Assert.Equal("'M42'", f.EditValOLV.Items(0).SubItems(2).Text)
                    Assert.Equal("Changed", f.EditValOLV.Items(0).ImageKey)
+
+                   ' A value its type cannot take still opens that type's editor.
+                   Ui.Load(f, Fits.Write(Path.Combine(Fits.Folder(), "odd.fits"), Fits.Card("XBINNING", "-2"), Fits.Card("BLANK", "'none'"), Fits.Card("DATE", "'sometime'")))
+                   For Each kind In {"XBINNING", "BLANK", "DATE"}
+                       Ui.Choose(f.HeaderValsOLV1, Ui.Row(f, kind))
+                       Ui.ClickCell(f.EditValOLV, 0, 2)
+                       Assert.IsType(types(kind), Ui.Editor(f))
+                       Ui.Press(Ui.Editor(f), Keys.Escape)
+                   Next
                End Sub)
     End Sub
 

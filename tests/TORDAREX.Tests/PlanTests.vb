@@ -152,6 +152,15 @@ Public Class PlanTests
                    Assert.Equal("OBJECT  = 'M42'                / target", Fits.Cards(Path.Combine(outDir, "a.fits"))(4).TrimEnd())
                    Assert.Equal("OBJECT  = 'M31'                / target", Fits.Cards(a)(4).TrimEnd())
                    Assert.Equal(4, f.FileListOLV.Items.Count)
+
+                   ' A file saved over its source leaves Save All copying the next, unchanged one.
+                   Dim c As String = Fits.Write(Path.Combine(dir, "c.fits"))
+                   f.LoadOneFile(c)
+                   Ui.Click(f.NoneButton)
+                   f.FileListOLV.Items(2).Checked = True
+                   f.FileListOLV.Items(4).Checked = True
+                   Ui.Click(f.SaveButton)
+                   Assert.Equal(File.ReadAllBytes(c), File.ReadAllBytes(Path.Combine(outDir, "c.fits")))
                End Sub)
     End Sub
 
