@@ -213,6 +213,9 @@ Partial Public Class Form1
             End Try
         Catch
         End Try
+        For Each key In {retval, regkey3, regkey2, regkey}
+            If key IsNot Nothing Then key.Close()
+        Next
         ' Runs whether or not the registry reads succeeded.
         CheckRegistration()
     End Sub

@@ -773,8 +773,8 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub saveLogCB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles saveLogCB.CheckedChanged
         If saveLogCB.CheckState = CheckState.Unchecked Then
-            If AppendLogCB.CheckState = CheckState.Checked Then
-                AppendLogCB.CheckState = CheckState.Unchecked
+            If AppendLogCB2.CheckState = CheckState.Checked Then
+                AppendLogCB2.CheckState = CheckState.Unchecked
             End If
         End If
     End Sub

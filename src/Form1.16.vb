@@ -532,16 +532,14 @@ End Class
                     ' 105000, above logSzMax, so writing restarts at index 0 instead.
                     If LogState.LogItemIdx + sep4Line >= LogState.logSzNow Then
                         Dim newSz As Integer = LogState.logSzNow + LogState.logSzInc
-                        ' The array grows or wraps only before the first wrap; after that its size
-                        ' is fixed.
-                        If LogState.logLoopCnt = 0 Then
-                            If newSz <= LogState.logSzMax Then
-                                LogState.logSzNow = newSz
-                                ReDim Preserve logEntries(LogState.logSzNow)
-                            Else
-                                LogState.LogItemIdx = 0
-                                LogState.logLoopCnt += 1
-                            End If
+                        ' The array grows only before the first wrap; after that its size is
+                        ' fixed and writing restarts at index 0 each time it reaches the end.
+                        If LogState.logLoopCnt = 0 And newSz <= LogState.logSzMax Then
+                            LogState.logSzNow = newSz
+                            ReDim Preserve logEntries(LogState.logSzNow)
+                        Else
+                            LogState.LogItemIdx = 0
+                            LogState.logLoopCnt += 1
                         End If
                     End If
                     newValue = inMsg

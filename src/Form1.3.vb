@@ -81,7 +81,7 @@ Partial Public Class Form1
                 ' Initialise the contents of the header file
 
                 Dim headerBytes(HeaderSize) As Byte
-                Dim lineBytes(HeaderLineSize) As Byte
+                Dim lineBytes(HeaderLineSize - 1) As Byte
                 Dim numUnreadBytes As Integer = HeaderSize
                 Dim numHeaderBytes As Integer = 0
 
@@ -722,7 +722,7 @@ Partial Public Class Form1
             fd(inIndex).fileSize = CInt(FITSheader.Length)
 
             Dim headerBytes(HeaderSize) As Byte
-            Dim lineBytes(HeaderLineSize) As Byte
+            Dim lineBytes(HeaderLineSize - 1) As Byte
 
             'Clear this
             numUnreadBytes = HeaderSize

@@ -426,6 +426,7 @@ Partial Public Class Form1
         Height = StringSize.Height
         StringGraphic.Dispose()
         StringImage.Dispose()
+        TestFont.Dispose()
     End Sub
 
     Public Function RemoveQuotes(ByVal inValue As String) As String
@@ -592,6 +593,7 @@ Partial Public Class Form1
                 ' here, so each later line starts with the line feed. That stray character lands
                 ' in item 0, before the first quote, and is never read.
                 ToolLines = streamReader.ReadToEnd().Split(Environment.NewLine)
+                streamReader.Close()
                 Dim MaxLine As Integer = UBound(ToolLines)
 
                 ' A resource with a single line, i.e. no line break, is not loaded at all.
@@ -638,6 +640,7 @@ Partial Public Class Form1
                 Dim streamReader = New StreamReader(mystream)
                 mystream.Seek(0, SeekOrigin.Begin)
                 keyLines = streamReader.ReadToEnd().Split(Environment.NewLine)
+                streamReader.Close()
                 Dim MaxLine As Integer = UBound(keyLines)
 
                 If MaxLine > 0 Then

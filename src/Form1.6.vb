@@ -46,6 +46,7 @@ Partial Public Class Form1
 
 
                 dictionary = iissourcereader.ReadToEnd.Split(Environment.NewLine)
+                iissourcereader.Close()
                 If UBound(dictionary) > 6 Then
                     ReDim fdt(UBound(dictionary) - 7)
                     For ix = 7 To UBound(dictionary)

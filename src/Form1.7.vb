@@ -412,9 +412,9 @@ Partial Public Class Form1
                         F4W2Log.AddLogEntry(lastRunStats, LogF4W2Activity.LogTypes.isUser, "Unknown Error reading Input File. Cannot Continue. ", True, False)
                         AbortAll = True
                         lastRunStats.ProcessErrorCount += 1
-                        ' Assigns rather than adds. Example: 5 files with 1 checked gives
-                        ' filesSkipped = 4.
-                        lastRunStats.filesSkipped = fileCount - lastRunStats.filesChecked
+                        ' Adds the files left, this one included, to the earlier skips. Example:
+                        ' 5 files with 1 checked adds 4.
+                        lastRunStats.filesSkipped += fileCount - lastRunStats.filesChecked
                     End If
                     F4W2Log.AddLogEntry(lastRunStats, LogF4W2Activity.LogTypes.isUser, "--------------------------------------------", True, False)
                 End If

@@ -146,10 +146,10 @@ Partial Public Class Form1
                         updateLog("Deleted : " & priorRecord, 0)
                     End If
                 ElseIf ModList(y).ModType = ISCurrentlyTypes.IsDeletingAllKeyword Then
-                    ' Only the first record found for the keyword is removed for this entry. The
-                    ' block count is not reduced here.
+                    ' Every record found for the keyword is removed for this entry. The block
+                    ' count is not reduced here.
                     foundIndex = findInFileHeader(ModList(y).keyWord, 1, ModList(y).keyWord)
-                    If foundIndex >= 0 Then
+                    While foundIndex >= 0
                         'found a record to Delete
                         priorRecord = updateHeader(foundIndex).RawHeaderLine
                         'Close the Gap in the rows
@@ -166,7 +166,8 @@ Partial Public Class Form1
                         lastRunStats.RecordsDeleted += 1
                         lastRunStats.totalUpdatesApplied += 1
                         updateLog("Deleted : " & priorRecord, 0)
-                    End If
+                        foundIndex = findInFileHeader(ModList(y).keyWord, 1, ModList(y).keyWord)
+                    End While
                 End If
             Next
 
@@ -251,7 +252,7 @@ Partial Public Class Form1
 
             'Save as a new updated file
 
-            Dim ISOtimestamp As String = String.Format("yyyyMMddHHmmssff", Now)
+            Dim ISOtimestamp As String = Now.ToString("yyyyMMddHHmmssff")
             ' The header and data are written under a suffixed name first, so the target is
             ' untouched until the size check passes.
             Dim newFileName As String = sfnOut & "." & ISOtimestamp
