@@ -15,7 +15,7 @@ Partial Public Class Form1
 
 #Region "FirstEventHandlers"
 
-    Private Function AnonymousMethod1(args As NavigationLogEventArgs)
+    Private Sub ShowNavigationLogChange(args As NavigationLogEventArgs)
         Try
             If args.CanNavigateBackwardChanged Then
                 BackButton.Enabled = ExplorerBrowser.NavigationLog.CanNavigateBackward
@@ -48,8 +48,7 @@ Partial Public Class Form1
         Catch ex As Exception
             displayMessage("Warning: " & ex.Message, True)
         End Try
-        Return Nothing
-    End Function
+    End Sub
 
     Private Sub explorerBrowser_SelectionChanged(sender As Object, e As EventArgs)
         selectionChanged.[Set]()
@@ -63,17 +62,15 @@ Partial Public Class Form1
         Try
             ' The handler may run off the UI thread; BeginInvoke queues the work onto the form's
             ' thread, and a failure to queue is ignored.
-            BeginInvoke(New MethodInvoker(Sub() AnonymousMethod4(args)))
+            BeginInvoke(New MethodInvoker(Sub() RememberNavigatedFolder(args)))
         Catch ex As Exception
         End Try
     End Sub
 
 
-    Private Function AnonymousMethod4(args As NavigationCompleteEventArgs)
+    Private Sub RememberNavigatedFolder(args As NavigationCompleteEventArgs)
         lastNavFiletb = args.NewLocation.ParsingName
-        Return Nothing
-
-    End Function
+    End Sub
 
     Private Sub Form1_Activate(sender As Object, e As EventArgs) Handles Me.Activated
         InExplorer = True
@@ -96,10 +93,10 @@ Partial Public Class Form1
     End Function
 
     Private Sub explorerBrowser_NavigationFailed(sender As Object, args As NavigationFailedEventArgs) Handles ExplorerBrowser.NavigationFailed
-        BeginInvoke(New MethodInvoker(Sub() AnonymousMethod5(args)))
+        BeginInvoke(New MethodInvoker(Sub() ShowCurrentNavigationEntry(args)))
     End Sub
 
-    Private Function AnonymousMethod5(args As NavigationFailedEventArgs)
+    Private Sub ShowCurrentNavigationEntry(args As NavigationFailedEventArgs)
         Try
             ' The combo is pointed back at the log's current entry.
             If ExplorerBrowser.NavigationLog.CurrentLocationIndex = -1 Then
@@ -110,23 +107,17 @@ Partial Public Class Form1
         Catch ex As Exception
             displayMessage("Explorer: " & ex.Message, True)
         End Try
-        Return Nothing
-
-    End Function
+    End Sub
 
     Private Sub explorerBrowser_NavigationPending(sender As Object, args As NavigationPendingEventArgs) Handles ExplorerBrowser.NavigationPending
-        Dim mcancel As Boolean
-        ' mcancel is never set, so this always lets the navigation go ahead.
-        args.Cancel = mcancel
-        BeginInvoke(New MethodInvoker(Sub() AnonymousMethod6(args)))
+        args.Cancel = False
+        BeginInvoke(New MethodInvoker(Sub() AfterNavigationPending(args)))
 
     End Sub
 
-    Private Function AnonymousMethod6(args As NavigationPendingEventArgs)
+    Private Sub AfterNavigationPending(args As NavigationPendingEventArgs)
 
-        Return Nothing
-
-    End Function
+    End Sub
 
 #End Region
 

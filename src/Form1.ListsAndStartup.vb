@@ -512,7 +512,7 @@ Handles ExplorerBrowser.ViewEnumerationComplete
 
         Try
             Me.BeginInvoke(New MethodInvoker(Sub()
-                                                 AnonymousMethod1(args)
+                                                 ShowNavigationLogChange(args)
 
                                              End Sub))
 
