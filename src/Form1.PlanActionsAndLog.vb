@@ -127,7 +127,7 @@ Partial Public Class Form1
         Return returnString
 
     End Function
-    Private Sub NewHeaderKeyBut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlanInsertBut.Click
+    Private Sub PlanInsertBut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlanInsertBut.Click
         'button will be used to insert the current library keyword, value and comment into the header.
 
         If EditEntryList Is Nothing OrElse EditEntryList.Count < 1 Then
@@ -190,7 +190,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub UpdateBut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlanUpdateBut.Click
+    Private Sub PlanUpdateBut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlanUpdateBut.Click
 
         If EditEntryList Is Nothing OrElse EditEntryList.Count < 1 Then
             displayMessage("Nothing in Editor. Updates are based on the Editor data. Options: i) Click header, ii) Select from Keyword Library or Property List", True)
@@ -465,7 +465,7 @@ Partial Public Class Form1
         LoadFromDialog()
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveArrowBut.Click
+    Private Sub SaveArrowBut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveArrowBut.Click
         selectSaveFolder()
     End Sub
 
@@ -932,7 +932,7 @@ Partial Public Class Form1
     ''' When unchecked, the last chosen folder is restored only if it still exists; otherwise the
     ''' box is blanked. If no folder was ever saved, the text is left as it is.
     ''' </summary>
-    Private Sub CheckBox1_CheckedChanged_2(sender As Object, e As EventArgs) Handles InputPathCB.CheckedChanged
+    Private Sub InputPathCB_CheckedChanged(sender As Object, e As EventArgs) Handles InputPathCB.CheckedChanged
         If InputPathCB.CheckState = CheckState.Checked Then
             TBFolderOut.Text = "Input"
         Else

@@ -203,7 +203,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles PlanReplaceBut.Click
+    Private Sub PlanReplaceBut_Click(sender As Object, e As EventArgs) Handles PlanReplaceBut.Click
         If EditEntryList Is Nothing OrElse EditEntryList.Count < 1 Then
             displayMessage("Nothing in Editor. Replacement require a Keyword selected from i) Header, ii) Keyword Library or Property List", True)
         Else
@@ -225,7 +225,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Label44_Click(sender As Object, e As EventArgs) Handles ProcReplaceInTB.Click
+    Private Sub ProcReplaceInTB_Click(sender As Object, e As EventArgs) Handles ProcReplaceInTB.Click
 
     End Sub
 
