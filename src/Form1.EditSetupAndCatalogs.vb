@@ -129,8 +129,8 @@ Partial Public Class Form1
         Dim borderWidth As Integer = SystemInformation.Border3DSize.Width
         ' Example: value column 200 and comment column 300 give fullLengthValue 500, and
         ' normalLengthValue becomes 200 plus the scroll bar width, e.g. 217.
-        normalLengthValue = EditValOLV.Columns(2).Width
-        commentLengthValue = EditValOLV.Columns(3).Width
+        normalLengthValue = eValue.Width
+        commentLengthValue = eComment.Width
         fullLengthValue = normalLengthValue + commentLengthValue
         normalLengthValue += scrollBarWidth
     End Sub
@@ -354,7 +354,7 @@ Partial Public Class Form1
                                     ' A value column as wide as value plus comment means the
                                     ' comment column has been folded into it, so no comment is
                                     ' kept.
-                                    If EditValOLV.Columns(2).Width = fullLengthValue Then
+                                    If Me.eValue.Width = fullLengthValue Then
                                         eComment = ""
                                     Else
                                         eComment = EditEntryList(0).eComment
@@ -370,7 +370,7 @@ Partial Public Class Form1
                             bProc = True
                             eValue = EditEntryList(0).eValue
 
-                            If EditValOLV.Columns(2).Width = fullLengthValue Then
+                            If Me.eValue.Width = fullLengthValue Then
                                 eComment = ""
                             Else
                                 eComment = EditEntryList(0).eComment

@@ -226,7 +226,7 @@ Partial Public Class Form1
             HeaderValsOLV1.TopItemIndex = topIndexRows
             displayMessage("Displaying " & infile, False, False)
             If STOLCB.CheckState = CheckState.Checked Then
-                ViewTab.SelectTab(0)
+                ViewTab.SelectTab(HeaderTab)
             End If
             ' Update the current directory
             setInFolder(infile)

@@ -50,7 +50,7 @@ Partial Public Class Form1
                         If w < 1 Then
                             'need to expand header
                             fd(fileIndex).NewHeaderCount += 1
-                            fd(fileIndex).headerSize += 2880
+                            fd(fileIndex).headerSize += HeaderSize
                             ReDim Preserve updateHeader((fd(fileIndex).NewHeaderCount * 36))
                             updateLog("Header Expanded to " & fd(fileIndex).headerSize, 0)
                         End If
@@ -138,7 +138,7 @@ Partial Public Class Form1
                         If x2 <= fd(fileIndex).NewHeaderCount - 1 Then
                             'Header can be shrunk
                             fd(fileIndex).NewHeaderCount -= 1
-                            fd(fileIndex).headerSize -= 2880
+                            fd(fileIndex).headerSize -= HeaderSize
                             ReDim Preserve updateHeader((fd(fileIndex).NewHeaderCount * 36))
                             updateLog("Header Contracted to " & fd(fileIndex).headerSize, 0)
                         End If
@@ -341,7 +341,7 @@ Partial Public Class Form1
             bytesLine = enc.GetBytes(strLine)
             ' Exactly 80 bytes are copied per record. Each RawHeaderLine must encode to at least
             ' 80 bytes, and a multibyte UTF-8 character shifts the columns.
-            Buffer.BlockCopy(bytesLine, 0, bytesHdr, y * 80, 80)
+            Buffer.BlockCopy(bytesLine, 0, bytesHdr, y * HeaderLineSize, HeaderLineSize)
         Next
 
         Return bytesHdr

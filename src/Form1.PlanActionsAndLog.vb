@@ -453,7 +453,7 @@ Partial Public Class Form1
 
     Private Sub FileListOLV_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FileListOLV.SizeChanged
         'forces the scroll bars to not appear on the FileListOLV by adjusting the width first column to be the width of the OLV
-        FileListOLV.Columns(0).Width = FileListOLV.ClientSize.Width
+        LoadedFilename.Width = FileListOLV.ClientSize.Width
     End Sub
 
 
@@ -892,30 +892,30 @@ Partial Public Class Form1
     ''' also refreshes the version list.
     ''' </summary>
     Private Sub InstallationTab_TabIndexChanged(sender As Object, e As EventArgs) Handles InstallationTab.TabIndexChanged
-        If InstallationTab.SelectedIndex = 0 Then
+        If InstallationTab.SelectedTab Is VersionsTab Then
             displayMessage("The name and version of each installed FITS4Win2 component is displayed here.", False)
-        ElseIf InstallationTab.SelectedIndex = 1 Then
+        ElseIf InstallationTab.SelectedTab Is RegistrationTab Then
 
             displayMessage("Existing FITS4Win2 registration will be displayed here. New registrations can be entered if no registration exists. ", False)
 
-        ElseIf InstallationTab.SelectedIndex = 2 Then
+        ElseIf InstallationTab.SelectedTab Is SupportLinksTab Then
             displayMessage("Links to the online documents for FITS4Win2 and TORDAREX at fitsdocs.example.", False)
-        ElseIf InstallationTab.SelectedIndex = 3 Then
+        ElseIf InstallationTab.SelectedTab Is ReadOnceTab Then
             displayMessage("Notes.", False)
         End If
     End Sub
 
     Private Sub InstallationTab_SelectedIndexChanged(sender As Object, e As EventArgs) Handles InstallationTab.SelectedIndexChanged
-        If InstallationTab.SelectedIndex = 0 Then
+        If InstallationTab.SelectedTab Is VersionsTab Then
             checkVersions()
             displayMessage("The name and version of each installed FITS4Win2 component is displayed here.", False)
-        ElseIf InstallationTab.SelectedIndex = 1 Then
+        ElseIf InstallationTab.SelectedTab Is RegistrationTab Then
 
             displayMessage("Existing FITS4Win2 registration will be displayed here. New registrations can be entered if no registration exists. ", False)
 
-        ElseIf InstallationTab.SelectedIndex = 2 Then
+        ElseIf InstallationTab.SelectedTab Is SupportLinksTab Then
             displayMessage("Links to the online documents for FITS4Win2 and TORDAREX at fitsdocs.example.", False)
-        ElseIf InstallationTab.SelectedIndex = 3 Then
+        ElseIf InstallationTab.SelectedTab Is ReadOnceTab Then
             displayMessage("Notes.", False)
         End If
     End Sub

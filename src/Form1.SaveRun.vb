@@ -163,7 +163,7 @@ Partial Public Class Form1
         'pre-run cleanup
         'Reset Counts
         'Reset captured errors
-        ViewTab.SelectTab(2) ' progress
+        ViewTab.SelectTab(RunStatsTab)
         LogLB.Items.Clear()
         F4W2Log.AddLogEntry(lastRunStats, LogF4W2Activity.LogTypes.isUser, "Preparing to apply update plan to selected files.", True, False)
         F4W2Log.AddLogEntry(lastRunStats, LogF4W2Activity.LogTypes.isUser, "Reset State ", True, False)

@@ -19,9 +19,9 @@ Partial Public Class Form1
 
     Private Sub EditValOLV_KeyUp(sender As Object, e As KeyEventArgs)
         If EditValOLV.IsCellEditing Then
-            ' Column index 2 is the value column; any other edited column is treated as the
-            ' comment column. Messages always describe the first entry in EditEntryList.
-            If EditValOLV.SelectedColumn.Index = 2 Then 'Value Column
+            ' Any edited column other than the value column is treated as the comment column.
+            ' Messages always describe the first entry in EditEntryList.
+            If EditValOLV.SelectedColumn.Index = eValue.Index Then
                 displayMessage("Editing Value for " & EditEntryList.Item(0).eKeyword & ". Max length: 20. Current Length: " & EditEntryList.Item(0).eValue.Length, False)
             Else 'Comment Column
                 displayMessage("Editing Comment for " & EditEntryList.Item(0).eKeyword & " value. Max length: 50. Current Length: " & EditEntryList.Item(0).eComment.Length, False)
@@ -330,8 +330,8 @@ Partial Public Class Form1
 
 
     Private Sub MainTab_SelectedIndexChanged(sender As Object, e As EventArgs) Handles MainTab.SelectedIndexChanged
-        ' On tab index 2, the note of the first tool is shown.
-        If MainTab.SelectedIndex = 2 Then
+        ' On the Tools tab, the note of the first tool is shown.
+        If MainTab.SelectedTab Is ToolTab Then
             RichTextBoxToolInfo.Text = ""
 
             RichTextBoxToolInfo.Text = Tools(0).ToolNote

@@ -117,20 +117,19 @@ Partial Public Class Form1
             fitsDT = newCardStr
             UpdateList.Add(New UpdatePlanEntry(rowRemoveEdit, ModList(modStart).ModType, cardKeyword, oldCardStr, sameCard, newCardStr, newSameCard, isLibrary))
             UpdateType.AspectGetter = Function(row As Object) As String
-                                          Dim uType As UInt16
+                                          Dim uType As ISCurrentlyTypes
                                           Dim typeStr As String
                                           uType = CType(row, UpdatePlanEntry).GetUpdateType
-                                          ' GetUpdateType codes: 0 Replace, 1 Modify, 2 Insert, 3
-                                          ' DeleteAll, 4 Delete. Any other value shows "Unknown".
-                                          If uType = 2 Then
+                                          ' Any other type shows "Unknown".
+                                          If uType = ISCurrentlyTypes.fromLibrary Then
                                               typeStr = "Insert"
-                                          ElseIf uType = 1 Then
+                                          ElseIf uType = ISCurrentlyTypes.fromHeader Then
                                               typeStr = "Modify"
-                                          ElseIf uType = 0 Then
+                                          ElseIf uType = ISCurrentlyTypes.fromAny Then
                                               typeStr = "Replace"
-                                          ElseIf uType = 4 Then
+                                          ElseIf uType = ISCurrentlyTypes.isDeletingSpecificRecord Then
                                               typeStr = "Delete"
-                                          ElseIf uType = 3 Then
+                                          ElseIf uType = ISCurrentlyTypes.IsDeletingAllKeyword Then
                                               typeStr = "DeleteAll"
                                           Else
                                               typeStr = "Unknown"
@@ -477,7 +476,7 @@ Partial Public Class Form1
             ' A card is 80 bytes, so the block grows once the new card's end reaches headerSize.
             ' Example: with headerSize 2880 the 36th card gives 36*80 = 2880 and triggers growth,
             ' so a spare slot always remains.
-            If (linesRead * 80) >= thisHeaderSize Then
+            If (linesRead * HeaderLineSize) >= thisHeaderSize Then
                 fd(FileListOLV.SelectedIndex).OldHeaderCount += 1                            '// Increment the header size by 1
                 fd(FileListOLV.SelectedIndex).headerSize += HeaderSize                '// and add 36 lines to it.
                 ' ReDim Preserve keeps the cards already stored. The upper bound is
@@ -502,7 +501,7 @@ Partial Public Class Form1
             linesRead += 1
             ' Same growth rule as addToFileHeader: the 36th card of a 2880-byte header adds
             ' another HeaderSize bytes.
-            If (linesRead * 80) >= thisHeaderSize Then
+            If (linesRead * HeaderLineSize) >= thisHeaderSize Then
                 fd(FileListOLV.SelectedIndex).OldHeaderCount += 1                            '// Increment the header size by 1
                 fd(FileListOLV.SelectedIndex).headerSize += HeaderSize                '// and add 36 lines to it.
                 ReDim Preserve singleFileHeader(0 To (fd(FileListOLV.SelectedIndex).OldHeaderCount * 36))

@@ -32,18 +32,18 @@ Partial Public Class Form1
         ' extend past the cell's own width.
         Dim editorCoW = New System.Drawing.Rectangle(e.CellBounds.X + leftMarg, e.CellBounds.Y + topMarg,
                                                      commentLengthValue - leftMarg, e.CellBounds.Height + vertMarg)
-        ' The value editor is made one scroll bar wider than column 2. Text boxes take that width
+        ' The value editor is made one scroll bar wider than the value column. Text boxes take that width
         ' back off. For example, a 150 pixel column with a 17 pixel scroll bar gives 150 - 2 + 17
         ' = 165 for spin editors and 148 for text boxes.
         Dim editorCoV = New System.Drawing.Rectangle(e.CellBounds.X + leftMarg, e.CellBounds.Y + topMarg,
-                                                     EditValOLV.Columns(2).Width - leftMarg + vertScrollBarWidth, e.CellBounds.Height + vertMarg)
+                                                     eValue.Width - leftMarg + vertScrollBarWidth, e.CellBounds.Height + vertMarg)
 
         If String.IsNullOrEmpty(EditString) Then EditString = ""
         MessageTextBox.Text = "Press Enter when finished editing"
 
-        ' CellEditValidating reads this index to decide whether NewValue is a value (column 2) or
+        ' CellEditValidating reads this index to decide whether NewValue is a value or
         ' a comment.
-        thisEdit.editingColumn = CType(e.Column, ColumnHeader).Index
+        thisEdit.editingColumn = e.Column.Index
         thisEdit.editWidth = 1
         ' A library index of 0 is not used as a mapping. Those rows take the branch below, which
         ' does not look at fdt.
@@ -52,7 +52,7 @@ Partial Public Class Form1
             Dim inType As FITSdataType = fdt(libind).FDatatype
             ' The comment column is checked before the data type, so a comment always gets a
             ' 50-character text box whatever the value's type.
-            If CType(e.Column, ColumnHeader).Index = 3 Then
+            If e.Column.Index = eComment.Index Then
                 Dim eComTemp As String = EditEntryList(0).eComment
                 Dim tbTxC As New TextBox()
                 tbTxC.MaxLength = 50
@@ -245,7 +245,7 @@ Partial Public Class Form1
                 FDTUnknown = FITSdataType.isString
 
 
-                If CType(e.Column, ColumnHeader).Index = 3 Then
+                If e.Column.Index = eComment.Index Then
 
                     Dim eComTemp As String = EditEntryList(0).eComment
                     Dim tbTxC As New TextBox()
@@ -256,7 +256,7 @@ Partial Public Class Form1
 
                 ElseIf (FDTUnknown = FITSdataType.isString) Then
 
-                    thisEdit.editingColumn = CType(e.Column, ColumnHeader).Index
+                    thisEdit.editingColumn = e.Column.Index
                     Dim eValTemp As String = EditEntryList(0).eValue
                     Dim tbTx As New TextBox()
                     tbTx.MaxLength = 20
@@ -522,7 +522,7 @@ Partial Public Class Form1
             End If
         End If
         localEditString = localKeyWord
-        If thisEdit.editingColumn = 2 Then
+        If thisEdit.editingColumn = eValue.Index Then
             Dim tempval As String = e.NewValue.GetType.Name
             ' The picker's Text holds the date in the custom format set in CellEditStarting.
             If e.Control Is ldtp Then
