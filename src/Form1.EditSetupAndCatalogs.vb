@@ -313,9 +313,7 @@ Partial Public Class Form1
                                 oldComment = singleFileHeader(HeaderValsOLV1.SelectedIndex).CardComment
                             End If
                             eComment = EditEntryList(0).eComment
-                            eValue = eValue
                             eComment = RTrim(eComment)
-                            oldValue = oldValue
                             oldComment = RTrim(oldComment)
 
                             ' Comments are right-trimmed before comparing, but values are not, so
@@ -336,9 +334,7 @@ Partial Public Class Form1
                                     oldComment = singleFileHeader(HeaderValsOLV1.SelectedIndex).CardComment
                                 End If
                                 eComment = EditEntryList(0).eComment
-                                eValue = eValue
                                 eComment = RTrim(eComment)
-                                oldValue = oldValue
                                 oldComment = RTrim(oldComment)
 
                                 If oldValue & oldComment = eValue & eComment Then

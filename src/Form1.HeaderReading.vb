@@ -108,9 +108,8 @@ Partial Public Class Form1
                     numUnreadBytes -= numBytesRead
 
                     ' Read an indexed header line from the block
-                    Dim loopTo As Integer = numHeaderBytes - 1
                     ' i is the byte offset of each 80-byte card within the block buffer.
-                    For i As Integer = 0 To loopTo Step HeaderLineSize
+                    For i As Integer = 0 To numHeaderBytes - 1 Step HeaderLineSize
                         ' Extract a single line 
                         For c As Integer = 0 To (HeaderLineSize - 1)
                             lineBytes(c) = headerBytes(c + i)
@@ -134,9 +133,9 @@ Partial Public Class Form1
 
                         ' Sort out other none ascii/utf8 characters
                         singleFileHeader(colIndex).CardName = Regex.Replace(singleFileHeader(colIndex).CardName, masterRegex, "")
-                        singleFileHeader(colIndex).CardAssignment = Regex.Replace(singleFileHeader(colIndex).CardAssignment, masterRegex, "").ToString()
-                        singleFileHeader(colIndex).CardValue = Regex.Replace(singleFileHeader(colIndex).CardValue, masterRegex, "").ToString()
-                        singleFileHeader(colIndex).CardComment = Regex.Replace(singleFileHeader(colIndex).CardComment, masterRegex, "").ToString()
+                        singleFileHeader(colIndex).CardAssignment = Regex.Replace(singleFileHeader(colIndex).CardAssignment, masterRegex, "")
+                        singleFileHeader(colIndex).CardValue = Regex.Replace(singleFileHeader(colIndex).CardValue, masterRegex, "")
+                        singleFileHeader(colIndex).CardComment = Regex.Replace(singleFileHeader(colIndex).CardComment, masterRegex, "")
 
                         ' Note the indicated value length may be reduced by row processing to reflect the "true" value and trailing comment.
                         singleFileHeader(colIndex).FullValue = singleFileHeader(colIndex).CardAssignment + singleFileHeader(colIndex).CardValue + singleFileHeader(colIndex).CardComment
@@ -148,7 +147,7 @@ Partial Public Class Form1
                         ' characters, the three fields are rejoined and split again. The first 20
                         ' characters become the value, the rest become the comment, and the
                         ' assignment is blanked.
-                        If (InStr(1, LTrim(RTrim(singleFileHeader(colIndex).CardAssignment.ToString)), "=") < 1) Or (singleFileHeader(colIndex).CardName.ToLower = "history ") Or (singleFileHeader(colIndex).CardName.ToLower = "comment ") Then
+                        If (InStr(1, LTrim(RTrim(singleFileHeader(colIndex).CardAssignment)), "=") < 1) Or (singleFileHeader(colIndex).CardName.ToLower = "history ") Or (singleFileHeader(colIndex).CardName.ToLower = "comment ") Then
                             If (singleFileHeader(colIndex).CardValue.Length >= 18) Then
                                 testCard = singleFileHeader(colIndex).CardAssignment + singleFileHeader(colIndex).CardValue + singleFileHeader(colIndex).CardComment
                                 singleFileHeader(colIndex).CardValue = testCard.Substring(0, 20)
@@ -744,8 +743,7 @@ Partial Public Class Form1
                     numUnreadBytes -= numBytesRead
 
                     ' Read an indexed header line from the block
-                    Dim loopTo As Integer = numHeaderBytes - 1
-                    For i As Integer = 0 To loopTo Step HeaderLineSize
+                    For i As Integer = 0 To numHeaderBytes - 1 Step HeaderLineSize
                         ' Extract a single line 
                         For c As Integer = 0 To (HeaderLineSize - 1)
                             lineBytes(c) = headerBytes(c + i)
@@ -770,9 +768,9 @@ Partial Public Class Form1
 
                         updateHeader(colIndex).CardName = Regex.Replace(updateHeader(colIndex).CardName, masterRegex, "")
 
-                        updateHeader(colIndex).CardValue = Regex.Replace(updateHeader(colIndex).CardValue, masterRegex, "").ToString()
+                        updateHeader(colIndex).CardValue = Regex.Replace(updateHeader(colIndex).CardValue, masterRegex, "")
 
-                        updateHeader(colIndex).CardComment = RTrim(Regex.Replace(updateHeader(colIndex).CardComment, masterRegex, "").ToString())
+                        updateHeader(colIndex).CardComment = RTrim(Regex.Replace(updateHeader(colIndex).CardComment, masterRegex, ""))
 
                         ' This checks for "= " here, while the display loader checks for "="
                         ' alone. The inner test skips any card whose assignment is exactly "= ",

@@ -257,9 +257,7 @@ Partial Public Class Form1
             ' untouched until the size check passes.
             Dim newFileName As String = sfnOut & "." & ISOtimestamp
             Dim enc As New UTF8Encoding 'Converts strings to Unicode Text format
-            Dim buffer(fd(inFDIndex).headerSize) As Byte
-            ' The preallocated array is replaced by the returned one, whose length is headerSize.
-            buffer = HeaderToByteArray(inFDIndex)
+            Dim buffer As Byte() = HeaderToByteArray(inFDIndex)
             Dim bytesToWrite As Integer = fd(inFDIndex).headerSize
             Using fsDest = New FileStream(newFileName, FileMode.Create, FileAccess.Write)
                 fsDest.Write(buffer, 0, bytesToWrite)
@@ -363,10 +361,7 @@ Partial Public Class Form1
 
     Private Sub LoadCompleteFile(ByVal infile As String, ByVal outFile As String)
 
-        Dim inFile1 As String = infile
-        Dim outFile1 As String = outFile
-
-        Using fsSource = New FileStream(inFile1, FileMode.Open, FileAccess.Read)
+        Using fsSource = New FileStream(infile, FileMode.Open, FileAccess.Read)
 
             Dim bytes As Byte() = New Byte(fsSource.Length - 1) {}
             ' The file length must fit an Integer.
@@ -389,7 +384,7 @@ Partial Public Class Form1
             End While
 
             numBytesToRead = bytes.Length
-            Using fsDest = New FileStream(outFile1, FileMode.Create, FileAccess.Write)
+            Using fsDest = New FileStream(outFile, FileMode.Create, FileAccess.Write)
                 fsDest.Write(bytes, 0, numBytesToRead)
             End Using
 

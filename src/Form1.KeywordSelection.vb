@@ -28,7 +28,6 @@ Partial Public Class Form1
         Dim dictionary() As String
         Dim index = 0
         Dim bss() As String
-        Dim exceptionmessage As String
         Dim peculiar = openquote + comma + openquote
         NewLibKeywordCombo.Items.Clear()
         Try
@@ -107,8 +106,7 @@ Partial Public Class Form1
             NewLibKeywordCombo.DropDownStyle = ComboBoxStyle.DropDownList
             If index > 0 Then NewLibKeywordCombo.SelectedIndex() = 0
         Catch ex As Exception
-            exceptionmessage = ex.Message
-            displayMessage(exceptionmessage, False, True)
+            displayMessage(ex.Message, False, True)
         End Try
         ' Returns the number of entries loaded. This is 0 when the resource is missing, and on an
         ' exception it is the count reached before the failure.
@@ -185,7 +183,6 @@ Partial Public Class Form1
         Dim ffilendx As Integer = 0
         Dim libKeywordNdx As Integer = 0
         Dim matchingKeyword As String = Nothing
-        Dim DiagMessage As String
 
         ' Index 0 and no selection (-1) both skip the lookup.
         If NewKeywordPropertyCombo.SelectedIndex > 0 Then
@@ -232,8 +229,7 @@ Partial Public Class Form1
                     'do nothing light should be off
                 End If
             Else
-                DiagMessage = "Anomaly detected during keyword lookup for '" + NewKeywordPropertyCombo.SelectedItem.ToString() + "'. Continuing."
-                Call displayMessage(DiagMessage, False, True)
+                Call displayMessage("Anomaly detected during keyword lookup for '" + NewKeywordPropertyCombo.SelectedItem.ToString() + "'. Continuing.", False, True)
                 Call setLights("NP")
             End If
 
@@ -324,7 +320,6 @@ Partial Public Class Form1
         Dim matchingKeyword As String = Nothing
         Dim libIndex As Integer
         Dim libKeyWordNdx As Integer
-        Dim withedit As Boolean
 
         'sanity check prevents no-file loaded error
         If Not sanityCheck() Then Exit Sub

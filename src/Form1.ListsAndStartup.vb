@@ -288,7 +288,7 @@ Partial Public Class Form1
 
         Dim arguments As ReadOnlyCollection(Of String) = My.Application.CommandLineArgs
         executing_assembly = Reflection.Assembly.GetEntryAssembly()
-        my_namespace = executing_assembly.GetName().Name.ToString
+        my_namespace = executing_assembly.GetName().Name
         checkVersions()
         newFITSList()
         NewHeaderOLV.CellToolTip.BackColor = Color.Black

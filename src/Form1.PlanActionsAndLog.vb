@@ -71,12 +71,9 @@ Partial Public Class Form1
 
     Private Sub MessageTextBox_MouseHover(sender As Object, e As EventArgs) Handles MessageTextBox.MouseHover
 
-        Dim thisString As String
-
-        thisString = MessageTextBox.Text
         ' "/r/n" is a literal four-character marker in message text, not an escape sequence. It
         ' becomes a real line break only in the tooltip; the text box keeps the marker.
-        toolTip1.SetToolTip(MessageTextBox, FormatStops2(thisString, "/r/n"))
+        toolTip1.SetToolTip(MessageTextBox, FormatStops2(MessageTextBox.Text, "/r/n"))
 
     End Sub
 
@@ -119,10 +116,9 @@ Partial Public Class Form1
     Public Function FormatStops2(ByVal inMessage As String, ByVal inDelimiter As String) As String
         'cleaner version of FormatStops
         On Error Resume Next
-        Dim ThisString As String = inMessage
         Dim returnString As String = ""
 
-        returnString = ThisString.Replace(inDelimiter, Environment.NewLine)
+        returnString = inMessage.Replace(inDelimiter, Environment.NewLine)
 
         Return returnString
 
@@ -170,8 +166,6 @@ Partial Public Class Form1
     End Sub
 
     Private Sub HeaderValsOLV1_ItemSelectionChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs) Handles HeaderValsOLV1.ItemSelectionChanged
-
-        Dim insomethingchanged As Boolean, allvaluescorrect As Boolean, atLeastOneValue As Boolean
 
     End Sub
 

@@ -17,7 +17,7 @@ Partial Public Class Form1
         Dim Start As UInt32 = 0
 
         If checkCount > 0 Then
-            displayMessage("Inserting " & CType(checkCount, String) & " Update Plan entries. ", False, False)
+            displayMessage("Inserting " & checkCount & " Update Plan entries. ", False, False)
 
             For i As Integer = 0 To checkCount - 1 Step 1
                 Dim FoundAlready As Boolean = False
@@ -72,7 +72,7 @@ Partial Public Class Form1
 
             refreshChangeView(-1)
 
-            displayMessage("Inserted " & CType(checkCount, String) & " update plan entries", False, False)
+            displayMessage("Inserted " & checkCount & " update plan entries", False, False)
 
         ElseIf listCount > 0 Then
             displayMessage("Check the box next to each entry you want to be inserted in all files, then try again.", False, True)
@@ -508,9 +508,9 @@ Partial Public Class Form1
         If lastLoaded >= 0 And lastLoaded < fileList.Count - 1 Then LoadOneFile(fileList(lastLoaded))
         If CountTotal > 1 Then
             If CountNotLoaded > 0 Then
-                MessageTextBox.Text() = "Finished loading " & CStr(CountTotal - CountNotLoaded) & " files. " & CStr(CountNotLoaded) & " non FITS files ignored"
+                MessageTextBox.Text() = "Finished loading " & (CountTotal - CountNotLoaded) & " files. " & CountNotLoaded & " non FITS files ignored"
             Else
-                MessageTextBox.Text = "Finished loading " & CType(CountTotal, String) & " files. "
+                MessageTextBox.Text = "Finished loading " & CountTotal & " files. "
             End If
         Else
             MessageTextBox.Text = "Finished: " & MessageTextBox.Text

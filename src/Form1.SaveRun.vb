@@ -297,8 +297,7 @@ Partial Public Class Form1
                     If File.Exists(fd(FileDetailsIndex).fullFileName) Then
                         F4W2Log.AddLogEntry(lastRunStats, LogF4W2Activity.LogTypes.isUser, " - OK ", False, False)
                         F4W2Log.AddLogEntry(lastRunStats, LogF4W2Activity.LogTypes.isUser, "Source: " & fd(FileDetailsIndex).fullFileName, True, False)
-                        Dim OutputFile As String = ""
-                        OutputFile = TBFolderOut.Text & fd(FileDetailsIndex).fileName
+                        Dim OutputFile As String = TBFolderOut.Text & fd(FileDetailsIndex).fileName
                         ' Option Compare Text makes these "=" tests case-insensitive, so "input"
                         ' or "INPUT" also writes back over the source. The output path is plain
                         ' concatenation, so TBFolderOut.Text must end in a separator: "C:\out\" &

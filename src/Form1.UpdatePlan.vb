@@ -81,25 +81,20 @@ Partial Public Class Form1
 
     Private Sub refreshChangeView(SetAll As Integer)            'setAll as -1= use Existing values, 0=setall False, 1=setall True. 
         Dim modStart As Int16
-        Dim oldCardStr, cardKeyword, interimStr As String
-        Dim sameCard, newCardStr, newSameCard As String
+        Dim oldCardStr, cardKeyword, newCardStr As String
         Dim rowRemoveEdit As Boolean
         Dim isLibrary As String
-        Dim fitsDT As String
         UpdateList = New List(Of UpdatePlanEntry)
         ' With modCount 0 the loop does not run, and an empty list is loaded into the view.
         For modStart = 0 To modCount - 1
             oldCardStr = ModList(modStart).oldData & ModList(modStart).oldComment
-            sameCard = ""
             ' An insert from the library has no existing card to show, so the old side reads
             ' "None".
             If ModList(modStart).ModType = ISCurrentlyTypes.fromLibrary Then
                 oldCardStr = "None"
-                sameCard = ""
             End If
             cardKeyword = ModList(modStart).keyWord
             newCardStr = ModList(modStart).newData & ModList(modStart).newComment
-            newSameCard = ""
             If SetAll = -1 Then
                 rowRemoveEdit = ModList(modStart).RemoveThis
             ElseIf SetAll = 0 Then
@@ -113,9 +108,7 @@ Partial Public Class Form1
             Else
                 isLibrary = "N"
             End If
-            interimStr = oldCardStr
-            fitsDT = newCardStr
-            UpdateList.Add(New UpdatePlanEntry(rowRemoveEdit, ModList(modStart).ModType, cardKeyword, oldCardStr, sameCard, newCardStr, newSameCard, isLibrary))
+            UpdateList.Add(New UpdatePlanEntry(rowRemoveEdit, ModList(modStart).ModType, cardKeyword, oldCardStr, "", newCardStr, "", isLibrary))
             UpdateType.AspectGetter = Function(row As Object) As String
                                           Dim uType As ISCurrentlyTypes
                                           Dim typeStr As String
@@ -406,7 +399,7 @@ Partial Public Class Form1
                 End If
                 ' If the old selection is gone or out of range, the first file is selected.
                 If selectedRowIndex > loadedFileList.Count - 1 Or selectedRowIndex < 0 Then selectedRowIndex = 0
-                loadFileList(CInt(selectedRowIndex), True)
+                loadFileList(selectedRowIndex, True)
                 updateFileCounts()
             ElseIf newFileCount = 0 And errvar = DialogResult.Yes Then
                 loadedFileList.Clear()

@@ -151,7 +151,7 @@ Partial Public Class Form1
             ElseIf (inType = FITSdataType.isUInt) Then
 
 
-                If EditString = "" Then EditString = CStr(0)
+                If EditString = "" Then EditString = "0"
                 Dim uiud As New UintUpDownFW
                 Dim vMin As UInt32
                 Dim vMax As UInt32
@@ -182,7 +182,7 @@ Partial Public Class Form1
             ElseIf (inType = FITSdataType.isInt) Then
 
 
-                If EditString = "" Then EditString = CStr(0)
+                If EditString = "" Then EditString = "0"
                 Dim uiud As New IntUpDownFW
                 Dim vMin As Int32
                 Dim vMax As Int32
@@ -503,7 +503,6 @@ Partial Public Class Form1
 
         If EditEntryList.Count < 1 Then Exit Sub
 
-        Dim localEditString As String
         Dim localKeyWord As String = ""
         Dim localAssignment As String = " ="
         Dim localNewValue As String = ""
@@ -521,7 +520,6 @@ Partial Public Class Form1
                 localKeyWord = LibraryMappings(NewLibKeywordCombo.SelectedIndex).LibraryKeyWord
             End If
         End If
-        localEditString = localKeyWord
         If thisEdit.editingColumn = eValue.Index Then
             Dim tempval As String = e.NewValue.GetType.Name
             ' The picker's Text holds the date in the custom format set in CellEditStarting.
@@ -542,7 +540,7 @@ Partial Public Class Form1
         End If
 
         ' Only the edited field is filled. The other is passed as an empty string.
-        LoadEditValue(localEditString, localAssignment, localNewValue, localNewComment, EditEntryList(0).edataType, True, editedValueStatus.isChanged)
+        LoadEditValue(localKeyWord, localAssignment, localNewValue, localNewComment, EditEntryList(0).edataType, True, editedValueStatus.isChanged)
 
 
 
@@ -565,7 +563,7 @@ Partial Public Class Form1
                               ByVal newOrgLine As String,
                               ByVal newNewLine As String,
                               ByVal inEditType As ISCurrentlyTypes) As Integer
-        Dim tempMdata, nMData, nMcomm As String
+        Dim tempMdata, nMData As String
         Dim orgdata As String
         FindEdit = -1
 
@@ -594,7 +592,7 @@ Partial Public Class Form1
                               ByVal orgLine As String,
                               ByVal inEditType As ISCurrentlyTypes,
                               ByVal oldOrNew As Integer) As Integer
-        Dim tempMdata, nMData, oMdata, nMcomm As String
+        Dim tempMdata, nMData As String
         Dim orgdata As String
         FindEdit = -1
         If oldOrNew = 0 Then
