@@ -69,7 +69,7 @@ Partial Public Class Form1
 
 
     Private Sub RememberNavigatedFolder(args As NavigationCompleteEventArgs)
-        lastNavFiletb = args.NewLocation.ParsingName
+        lastNavFolder = args.NewLocation.ParsingName
     End Sub
 
     Private Sub Form1_Activate(sender As Object, e As EventArgs) Handles Me.Activated
@@ -159,7 +159,7 @@ Partial Public Class Form1
         My.Settings.lastTBFolderOut = TBFolderOut.Text
         My.Settings.oWrite = OverWriteCB.CheckState
         My.Settings.saveAll = SaveAllCB.CheckState
-        My.Settings.explorerPath = lastNavFiletb
+        My.Settings.explorerPath = lastNavFolder
         My.Settings.StolCB = STOLCB.CheckState
         My.Settings.EditSaveCB = EditSaveCB.CheckState
         My.Settings.EditPlanCB = EditPlanCB.CheckState
@@ -421,13 +421,13 @@ Partial Public Class Form1
         ' In VB an empty string also equals Nothing, so "" returns Nothing.
         If Not inValue = Nothing Then
             OutValue = inValue.Clone
-            ' InStr is 1-based, so GotOne - 1 is the 0-based position. Every apostrophe is
+            ' InStr is 1-based, so quotePos - 1 is the 0-based position. Every apostrophe is
             ' removed, e.g. "'O''HARA'" becomes "OHARA".
-            Dim GotOne As Long = InStr(OutValue, "'")
+            Dim quotePos As Long = InStr(OutValue, "'")
             Try
-                Do Until GotOne = 0
-                    OutValue = OutValue.Substring(0, GotOne - 1) & OutValue.Substring(GotOne)
-                    GotOne = InStr(OutValue, "'")
+                Do Until quotePos = 0
+                    OutValue = OutValue.Substring(0, quotePos - 1) & OutValue.Substring(quotePos)
+                    quotePos = InStr(OutValue, "'")
                 Loop
             Catch ex As Exception
                 OutValue = inValue
@@ -453,13 +453,13 @@ Partial Public Class Form1
 
     Public Function FixQuotes(ByVal inValue As String) As String
         Dim OutValue As String = inValue.Clone
-        Dim GotOne As Long = InStr(OutValue, "'")
+        Dim quotePos As Long = InStr(OutValue, "'")
         Dim newValue As String = Nothing
         Try
-            Do Until GotOne = 0
-                newValue += OutValue.Substring(0, GotOne - 1) & "'"
-                OutValue = OutValue.Substring(GotOne)
-                GotOne = InStr(OutValue, "'")
+            Do Until quotePos = 0
+                newValue += OutValue.Substring(0, quotePos - 1) & "'"
+                OutValue = OutValue.Substring(quotePos)
+                quotePos = InStr(OutValue, "'")
             Loop
             If Not String.IsNullOrEmpty(OutValue) Then
                 newValue += OutValue
@@ -475,15 +475,15 @@ Partial Public Class Form1
     End Function
 
     Private Function RemoveEquals(ByVal inValue As String) As String
-        Dim GotOne As UInteger = 0
+        Dim equalsPos As UInteger = 0
         Dim OutValue As String = ""
 
         Try
             ' Returns the trimmed text after the first "=", e.g. "NAXIS   = 2" gives "2"; without
             ' "=" the whole text is trimmed.
-            GotOne = InStr(inValue, "=")
-            If GotOne > 0 Then
-                OutValue = LTrim(RTrim(inValue.Substring(GotOne)))
+            equalsPos = InStr(inValue, "=")
+            If equalsPos > 0 Then
+                OutValue = LTrim(RTrim(inValue.Substring(equalsPos)))
 
             Else
                 OutValue = LTrim(RTrim(inValue))

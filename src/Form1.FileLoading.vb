@@ -23,7 +23,7 @@ Partial Public Class Form1
     Public InExplorer As Boolean = False
     Public ExplorerLoadedCount As Integer = 0
 
-    Public lastNavFiletb As String = ""
+    Public lastNavFolder As String = ""
 
     ' Updater handling
 
@@ -86,7 +86,7 @@ Partial Public Class Form1
     Dim fod(600) As FolderDetails
     Dim fdSize As Integer = 200
     Dim fdtMax As UInt32 = 200
-    Dim fdt(fdtMax) As FITSDataTypesFromFile2
+    Dim fdt(fdtMax) As FITSDataTypesFromFile
     Dim F4W2Log As LogF4W2Activity = New LogF4W2Activity()
 
     Public Sub New()
@@ -126,9 +126,9 @@ Partial Public Class Form1
         ' And evaluates both operands. Directory.Exists returns False for an empty or Nothing
         ' path, so "C:\" is used instead.
         If Not String.IsNullOrEmpty(My.Settings.explorerPath) And Directory.Exists(My.Settings.explorerPath) Then
-            lastNavFiletb = My.Settings.explorerPath
+            lastNavFolder = My.Settings.explorerPath
         Else
-            lastNavFiletb = "C:\"
+            lastNavFolder = "C:\"
         End If
 
         ' This runs right after InitializeComponent, so it reflects the designer text of
@@ -191,11 +191,11 @@ Partial Public Class Form1
         ' or we have selected new files via "append file"
 
         Dim result As DialogResult
-        Dim orilen As Integer
-        Dim mflen As Integer
+        Dim lastIndex As Integer
+        Dim lastPicked As Integer
         Dim CFLIndex As Integer = 0
 
-        orilen = 0
+        lastIndex = 0
         FITSFileDialog.Title = "TORDAREX - Select FITS Files To Load"
 
         Try
@@ -210,8 +210,8 @@ Partial Public Class Form1
                     ' The bound is an upper index, not a length: 3 files give fd(0) to fd(3).
                     ' Earlier entries are discarded, matching the cleared loadedFileList.
                     ReDim fd((FITSFileDialog.FileNames.Count))
-                    mflen = FITSFileDialog.FileNames.Count - 1
-                    For i As Integer = 0 To mflen
+                    lastPicked = FITSFileDialog.FileNames.Count - 1
+                    For i As Integer = 0 To lastPicked
                         loadedFileList.Add(New loadedFiles(False, FITSFileDialog.SafeFileNames(i)))
                         updateFileCounts()
                         setFileStats(FITSFileDialog.SafeFileNames(i), FITSFileDialog.FileNames(i), i)
@@ -225,13 +225,13 @@ Partial Public Class Form1
                     Dim thisloadedFileListCount As Integer = loadedFileList.Count
                     ' fd() was grown with Preserve just above, so existing entries keep their
                     ' slots and there is room for every picked file even if none is a duplicate.
-                    mflen = FITSFileDialog.FileNames.Count - 1
-                    For i As Integer = 0 To mflen
+                    lastPicked = FITSFileDialog.FileNames.Count - 1
+                    For i As Integer = 0 To lastPicked
                         ' Files already in the list are skipped here without a message, unlike
                         ' LoadOneFile, which resets their stats and reports them as reloaded.
-                        Dim tmp As Integer = findFile(FITSFileDialog.FileNames(i))
+                        Dim existingIndex As Integer = findFile(FITSFileDialog.FileNames(i))
                         ' -1 means that it wasn't found in fd(), anything else means it was already present in fd()
-                        If tmp < 0 Then
+                        If existingIndex < 0 Then
                             ' If it's not a duplicate then add it.
                             loadedFileList.Add(New loadedFiles(False, FITSFileDialog.SafeFileNames(i)))
                             ' The new entry's fd() slot equals its position in loadedFileList,
@@ -245,8 +245,8 @@ Partial Public Class Form1
                     Loading = False
                 End If
                 ' Need to update UI with set of images loaded in - only look for new files.
-                orilen = loadedFileList.Count - 1
-                loadFileList(orilen, True)
+                lastIndex = loadedFileList.Count - 1
+                loadFileList(lastIndex, True)
             End If
         Catch ex As Exception
             displayMessage("Error Loading Image: " + ex.Message, False, True)
@@ -259,11 +259,11 @@ Partial Public Class Form1
         ' Need to get the list(s) of files/folders from wherever we've been called from.
         Dim currFile As String
         Dim currFileIndex As Integer = 0
-        Dim stringname As New List(Of String)
+        Dim filesToLoad As New List(Of String)
         Dim extensionOnlyLower As String
         Dim fileExtension As String
-        Dim filetotal As Integer
-        Dim orictrl As CheckState
+        Dim lastIndex As Integer
+        Dim savedAppendState As CheckState
 
         ' VB's And evaluates both operands, so SelectedItems is read even when the earlier
         ' conditions are False.
@@ -272,15 +272,15 @@ Partial Public Class Form1
             ' then becomes 1 and goes back to 0 after the last file loads, or when it equals the
             ' size of the selection.
             If ExplorerLoadedCount = 0 Then
-                filetotal = ExplorerBrowser.SelectedItems.Count - 1
-                For k As Integer = 0 To filetotal
+                lastIndex = ExplorerBrowser.SelectedItems.Count - 1
+                For k As Integer = 0 To lastIndex
                     currFile = ExplorerBrowser.SelectedItems(k).ParsingName
                     fileExtension = ExtensionOnly(currFile)
                     If System.IO.File.Exists(currFile) And
                         (fileExtension = "fit" Or
                         fileExtension = "fits" Or
                         fileExtension = "fts") Then
-                        stringname.Add(currFile)
+                        filesToLoad.Add(currFile)
                     End If
                 Next k
                 ExplorerLoadedCount += 1
@@ -288,43 +288,43 @@ Partial Public Class Form1
                 ExplorerLoadedCount = 0
             End If
         Else
-            filetotal = cmdLineArgs.Count - 1
-            For k As Integer = 0 To filetotal
+            lastIndex = cmdLineArgs.Count - 1
+            For k As Integer = 0 To lastIndex
                 currFile = cmdLineArgs(k)
                 extensionOnlyLower = ExtensionOnly(cmdLineArgs(k))
                 If System.IO.File.Exists(currFile) And
                 (extensionOnlyLower = "fit" Or
                 extensionOnlyLower = "fits" Or
                 extensionOnlyLower = "fts") Then
-                    stringname.Add(currFile)
+                    filesToLoad.Add(currFile)
                 End If
             Next k
         End If
 
         ' now go through the file list - if there are more than one file set the append to true - we've got a collection of files.
         Loading = True
-        orictrl = AppendFilesChk.CheckState
+        savedAppendState = AppendFilesChk.CheckState
         ' With more than one file, append is forced on so each LoadOneFile adds to the list
         ' instead of replacing it; the user's setting is restored afterwards. A single file keeps
         ' the user's choice, so with append off it replaces the list.
-        If stringname.Count > 1 And orictrl = CheckState.Unchecked Then
+        If filesToLoad.Count > 1 And savedAppendState = CheckState.Unchecked Then
             AppendFilesChk.CheckState = CheckState.Checked
         End If
 
-        For currFileIndex = 0 To stringname.Count - 1
+        For currFileIndex = 0 To filesToLoad.Count - 1
             ' Depending on the file we're appending under a command line or Explorer do we need to set up the messagetext.
-            If Not currFileIndex >= stringname.Count - 1 Then
+            If Not currFileIndex >= filesToLoad.Count - 1 Then
                 ' Only the last file goes through the overload that also updates the folder box;
                 ' earlier files pass displayValues False.
-                LoadOneFile(stringname(currFileIndex), False)
+                LoadOneFile(filesToLoad(currFileIndex), False)
             Else
-                LoadOneFile(stringname(currFileIndex))
+                LoadOneFile(filesToLoad(currFileIndex))
                 ExplorerLoadedCount = 0
             End If
         Next
 
-        If AppendFilesChk.CheckState <> orictrl Then
-            AppendFilesChk.CheckState = orictrl
+        If AppendFilesChk.CheckState <> savedAppendState Then
+            AppendFilesChk.CheckState = savedAppendState
         End If
         Loading = False
     End Sub
@@ -360,9 +360,9 @@ Partial Public Class Form1
                     ' Grows fd() by one while keeping earlier entries, so the slot at
                     ' loadedFileList.Count exists before setFileStats writes to it.
                     ReDim Preserve fd(loadedFileList.Count + lengthToLoad)
-                    Dim tmp As Integer = loadedFileList.Count
+                    Dim newIndex As Integer = loadedFileList.Count
                     loadedFileList.Add(New loadedFiles(False, filename))
-                    setFileStats(filename, inFile, tmp)
+                    setFileStats(filename, inFile, newIndex)
                     newFileLoadedIndex = loadedFileList.Count - 1
                 End If
             Else
@@ -406,9 +406,9 @@ Partial Public Class Form1
                 Else
                     Dim lengthToLoad As Int32 = 1
                     ReDim Preserve fd(loadedFileList.Count + lengthToLoad)
-                    Dim tmp As Integer = loadedFileList.Count
+                    Dim newIndex As Integer = loadedFileList.Count
                     loadedFileList.Add(New loadedFiles(False, filename))
-                    setFileStats(filename, inFile, tmp)
+                    setFileStats(filename, inFile, newIndex)
                     newFileLoadedIndex = loadedFileList.Count - 1
                 End If
             Else

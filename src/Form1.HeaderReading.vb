@@ -58,7 +58,7 @@ Partial Public Class Form1
         ' End Edit
         Dim FinalEND As Boolean = False
 
-        Dim colIndex As UInt32 = 0
+        Dim cardIndex As UInt32 = 0
 
         Dim Card As String
         Dim bytesRead As UInt32 = 0
@@ -77,7 +77,7 @@ Partial Public Class Form1
             fd(inIndex).OldHeaderCount = 1
 
             ' Open the selected file
-            Using FITSheader As New System.IO.FileStream(infile, IO.FileMode.Open, IO.FileAccess.Read)
+            Using fitsStream As New System.IO.FileStream(infile, IO.FileMode.Open, IO.FileAccess.Read)
                 ' Initialise the contents of the header file
 
                 Dim headerBytes(HeaderSize) As Byte
@@ -90,7 +90,7 @@ Partial Public Class Form1
                 While numUnreadBytes > 0 And FinalEND = False
                     ' Read can return fewer bytes than asked for, so each call appends at
                     ' numHeaderBytes until the 2,880-byte block is complete.
-                    Dim numBytesRead As Integer = FITSheader.Read(headerBytes, numHeaderBytes, numUnreadBytes)
+                    Dim numBytesRead As Integer = fitsStream.Read(headerBytes, numHeaderBytes, numUnreadBytes)
 
                     ' End of File = Not Bytes Read
                     ' End of Header = end of block - compare header size (usually 2880)
@@ -119,40 +119,40 @@ Partial Public Class Form1
                         Card = ue8.GetString(lineBytes)
                         ' The raw decoded card is kept so a rewrite can reproduce the original
                         ' spacing.
-                        singleFileHeader(colIndex).RawHeaderLine = Card ' No Apostrophes changes
+                        singleFileHeader(cardIndex).RawHeaderLine = Card ' No Apostrophes changes
                         ' The value portion of the date may contain an Apostrophe for example "Today's Date" THIS IS THE ONLY LIKELY POSSIBILITY FOR THE FULL VALUE
-                        singleFileHeader(colIndex).FullValue = FixQuotes(Card.Substring(8, 72))
+                        singleFileHeader(cardIndex).FullValue = FixQuotes(Card.Substring(8, 72))
 
                         ' These are fixed card columns: name 0-7, assignment 8-9, value 10-29,
                         ' comment from 30 on. The cuts must be made before the regex cleanup,
                         ' which can shorten the fields.
-                        singleFileHeader(colIndex).CardName = Card.Substring(0, 8)
-                        singleFileHeader(colIndex).CardAssignment = FixQuotes(Card.Substring(8, 2))
-                        singleFileHeader(colIndex).CardComment = FixQuotes(Card.Substring(30))
-                        singleFileHeader(colIndex).CardValue = FixQuotes(Card.Substring(10, 20))
+                        singleFileHeader(cardIndex).CardName = Card.Substring(0, 8)
+                        singleFileHeader(cardIndex).CardAssignment = FixQuotes(Card.Substring(8, 2))
+                        singleFileHeader(cardIndex).CardComment = FixQuotes(Card.Substring(30))
+                        singleFileHeader(cardIndex).CardValue = FixQuotes(Card.Substring(10, 20))
 
                         ' Sort out other none ascii/utf8 characters
-                        singleFileHeader(colIndex).CardName = Regex.Replace(singleFileHeader(colIndex).CardName, masterRegex, "")
-                        singleFileHeader(colIndex).CardAssignment = Regex.Replace(singleFileHeader(colIndex).CardAssignment, masterRegex, "")
-                        singleFileHeader(colIndex).CardValue = Regex.Replace(singleFileHeader(colIndex).CardValue, masterRegex, "")
-                        singleFileHeader(colIndex).CardComment = Regex.Replace(singleFileHeader(colIndex).CardComment, masterRegex, "")
+                        singleFileHeader(cardIndex).CardName = Regex.Replace(singleFileHeader(cardIndex).CardName, masterRegex, "")
+                        singleFileHeader(cardIndex).CardAssignment = Regex.Replace(singleFileHeader(cardIndex).CardAssignment, masterRegex, "")
+                        singleFileHeader(cardIndex).CardValue = Regex.Replace(singleFileHeader(cardIndex).CardValue, masterRegex, "")
+                        singleFileHeader(cardIndex).CardComment = Regex.Replace(singleFileHeader(cardIndex).CardComment, masterRegex, "")
 
                         ' Note the indicated value length may be reduced by row processing to reflect the "true" value and trailing comment.
-                        singleFileHeader(colIndex).FullValue = singleFileHeader(colIndex).CardAssignment + singleFileHeader(colIndex).CardValue + singleFileHeader(colIndex).CardComment
+                        singleFileHeader(cardIndex).FullValue = singleFileHeader(cardIndex).CardAssignment + singleFileHeader(cardIndex).CardValue + singleFileHeader(cardIndex).CardComment
 
-                        Dim testCard As String
+                        Dim joinedCard As String
 
                         ' This tests for a commentary card: no "=" in columns 9-10, or a name of
                         ' exactly "HISTORY " or "COMMENT ". When the cleaned value is at least 18
                         ' characters, the three fields are rejoined and split again. The first 20
                         ' characters become the value, the rest become the comment, and the
                         ' assignment is blanked.
-                        If (InStr(1, LTrim(RTrim(singleFileHeader(colIndex).CardAssignment)), "=") < 1) Or (singleFileHeader(colIndex).CardName.ToLower = "history ") Or (singleFileHeader(colIndex).CardName.ToLower = "comment ") Then
-                            If (singleFileHeader(colIndex).CardValue.Length >= 18) Then
-                                testCard = singleFileHeader(colIndex).CardAssignment + singleFileHeader(colIndex).CardValue + singleFileHeader(colIndex).CardComment
-                                singleFileHeader(colIndex).CardValue = testCard.Substring(0, 20)
-                                singleFileHeader(colIndex).CardComment = testCard.Substring(20, testCard.Length - 20)
-                                singleFileHeader(colIndex).CardAssignment = "  "
+                        If (InStr(1, LTrim(RTrim(singleFileHeader(cardIndex).CardAssignment)), "=") < 1) Or (singleFileHeader(cardIndex).CardName.ToLower = "history ") Or (singleFileHeader(cardIndex).CardName.ToLower = "comment ") Then
+                            If (singleFileHeader(cardIndex).CardValue.Length >= 18) Then
+                                joinedCard = singleFileHeader(cardIndex).CardAssignment + singleFileHeader(cardIndex).CardValue + singleFileHeader(cardIndex).CardComment
+                                singleFileHeader(cardIndex).CardValue = joinedCard.Substring(0, 20)
+                                singleFileHeader(cardIndex).CardComment = joinedCard.Substring(20, joinedCard.Length - 20)
+                                singleFileHeader(cardIndex).CardAssignment = "  "
                             End If
                         End If
 
@@ -161,9 +161,9 @@ Partial Public Class Form1
                         Dim tkeywordIndex As Integer = -1
 
                         ' This must run after the card fields are set. It writes the library and
-                        ' property indexes into singleFileHeader(colIndex) and the back-links into
+                        ' property indexes into singleFileHeader(cardIndex) and the back-links into
                         ' LibraryMappings and PropertyMappings.
-                        classifyHeaderKeyword(singleFileHeader(colIndex).CardName, colIndex, tlibraryIndex, tkeywordIndex, fEditable)
+                        classifyHeaderKeyword(singleFileHeader(cardIndex).CardName, cardIndex, tlibraryIndex, tkeywordIndex, fEditable)
                         ' Keywords unknown to the library are always editable, and of unknown type.
                         If tlibraryIndex < 0 Then
                             fEditable = True
@@ -174,20 +174,20 @@ Partial Public Class Form1
                         End If
 
                         ' Check for END card
-                        If StrComp(LTrim(RTrim(singleFileHeader(colIndex).CardName.ToUpper)), "END", CompareMethod.Text) = 0 Then
+                        If StrComp(LTrim(RTrim(singleFileHeader(cardIndex).CardName.ToUpper)), "END", CompareMethod.Text) = 0 Then
                             'Set the ending
-                            classifyHeaderKeyword(singleFileHeader(colIndex).CardName, colIndex, tlibraryIndex, tkeywordIndex, fEditable)
-                            ' END is added without incrementing colIndex, so linesRead counts only
+                            classifyHeaderKeyword(singleFileHeader(cardIndex).CardName, cardIndex, tlibraryIndex, tkeywordIndex, fEditable)
+                            ' END is added without incrementing cardIndex, so linesRead counts only
                             ' the cards before END. END also keeps its untrimmed value and
                             ' comment.
                             FinalEND = True
-                            FileHeaderList.Add(New FileHeaderEntry(singleFileHeader(colIndex).CardName, singleFileHeader(colIndex).FullValue, singleFileHeader(colIndex).CardValue, singleFileHeader(colIndex).CardComment, fEditable, thisDataType, tkeywordIndex, tlibraryIndex))
+                            FileHeaderList.Add(New FileHeaderEntry(singleFileHeader(cardIndex).CardName, singleFileHeader(cardIndex).FullValue, singleFileHeader(cardIndex).CardValue, singleFileHeader(cardIndex).CardComment, fEditable, thisDataType, tkeywordIndex, tlibraryIndex))
                             Exit For
                         Else
                             ' Every card other than END is stored with its value right-trimmed and
                             ' its comment trimmed on both sides.
-                            FileHeaderList.Add(New FileHeaderEntry(singleFileHeader(colIndex).CardName, singleFileHeader(colIndex).FullValue, RTrim(singleFileHeader(colIndex).CardValue), LTrim(RTrim(singleFileHeader(colIndex).CardComment)), fEditable, thisDataType, tkeywordIndex, tlibraryIndex))
-                            colIndex += 1UI
+                            FileHeaderList.Add(New FileHeaderEntry(singleFileHeader(cardIndex).CardName, singleFileHeader(cardIndex).FullValue, RTrim(singleFileHeader(cardIndex).CardValue), LTrim(RTrim(singleFileHeader(cardIndex).CardComment)), fEditable, thisDataType, tkeywordIndex, tlibraryIndex))
+                            cardIndex += 1UI
                         End If
                         ' DoEvents lets the UI repaint during the load, so other handlers may run
                         ' before the next card is read.
@@ -210,8 +210,8 @@ Partial Public Class Form1
                 End While
 
                 ' Store the results
-                fd(inIndex).linesRead = colIndex
-                FITSheader.Close()
+                fd(inIndex).linesRead = cardIndex
+                fitsStream.Close()
             End Using
 
             ' At this point the current header count is the same as the old
@@ -250,11 +250,11 @@ Partial Public Class Form1
 
             ' Show the correct line is selected
             If selectedSomething = True Then
-                Dim findMyself As Integer = findInFileHeader(tmpKeyword, 0, tmpKeyword)
+                Dim keywordRow As Integer = findInFileHeader(tmpKeyword, 0, tmpKeyword)
                 ' This bounds check keeps a keyword that is not in the new header from selecting a
                 ' row that does not exist.
-                If findMyself >= 0 And findMyself < HeaderValsOLV1.Items.Count Then
-                    HeaderValsOLV1.Items(findMyself).Selected = True
+                If keywordRow >= 0 And keywordRow < HeaderValsOLV1.Items.Count Then
+                    HeaderValsOLV1.Items(keywordRow).Selected = True
                     HeaderValsOLV1.SelectedItem.EnsureVisible()
                     setupFromHeader()
                     setLights("MH")
@@ -690,7 +690,7 @@ Partial Public Class Form1
         Dim FinalEND As Boolean = False
 
         ' The column index
-        Dim colIndex As UInt32 = 0
+        Dim cardIndex As UInt32 = 0
 
         ' Identify a single fits header line
         Dim headerCard As String
@@ -714,11 +714,11 @@ Partial Public Class Form1
         fd(inIndex).NewHeaderCount = 1
 
         ' Open the selected file
-        Using FITSheader As New System.IO.FileStream(infile, IO.FileMode.Open, IO.FileAccess.Read)
+        Using fitsStream As New System.IO.FileStream(infile, IO.FileMode.Open, IO.FileAccess.Read)
 
             ' CInt throws an OverflowException for files longer than 2,147,483,647 bytes, and it
             ' is not caught in this method.
-            fd(inIndex).fileSize = CInt(FITSheader.Length)
+            fd(inIndex).fileSize = CInt(fitsStream.Length)
 
             Dim headerBytes(HeaderSize) As Byte
             Dim lineBytes(HeaderLineSize - 1) As Byte
@@ -731,7 +731,7 @@ Partial Public Class Form1
             While FinalHeader = False
 
                 If FinalEND = False Then
-                    Dim numBytesRead As Integer = FITSheader.Read(headerBytes, numHeaderBytes, numUnreadBytes)
+                    Dim numBytesRead As Integer = fitsStream.Read(headerBytes, numHeaderBytes, numUnreadBytes)
 
                     If numBytesRead = 0 Then
                         Exit While
@@ -753,45 +753,45 @@ Partial Public Class Form1
                         headerCard = ue8.GetString(lineBytes)
                         ' The raw line keeps the untouched text, because trimming would change the
                         ' layout when the header is rewritten.
-                        updateHeader(colIndex).RawHeaderLine = headerCard ' Stops the whitespace trim from ruining header rewrites
+                        updateHeader(cardIndex).RawHeaderLine = headerCard ' Stops the whitespace trim from ruining header rewrites
 
                         ' Check for lost apostrophes when separating name and value? 
                         ' Such as Date = 'Today's a nice day ' some FITS writers are not intelligent and will just look for the Equals sign
                         cardName = headerCard.Substring(0, 8)
-                        updateHeader(colIndex).CardName = cardName
-                        updateHeader(colIndex).CardAssignment = FixQuotes(headerCard.Substring(8, 2))
+                        updateHeader(cardIndex).CardName = cardName
+                        updateHeader(cardIndex).CardAssignment = FixQuotes(headerCard.Substring(8, 2))
                         ' As readbytes includes any 0A (Cr/Lf) characters a check must be made for the maximum length of the header
-                        updateHeader(colIndex).CardValue = FixQuotes((headerCard.Substring(10, 20)))
-                        updateHeader(colIndex).CardComment = (FixQuotes(headerCard.Substring(30)))
+                        updateHeader(cardIndex).CardValue = FixQuotes((headerCard.Substring(10, 20)))
+                        updateHeader(cardIndex).CardComment = (FixQuotes(headerCard.Substring(30)))
 
                         ' Sort out other none ascii/utf8 characters
 
-                        updateHeader(colIndex).CardName = Regex.Replace(updateHeader(colIndex).CardName, masterRegex, "")
+                        updateHeader(cardIndex).CardName = Regex.Replace(updateHeader(cardIndex).CardName, masterRegex, "")
 
-                        updateHeader(colIndex).CardValue = Regex.Replace(updateHeader(colIndex).CardValue, masterRegex, "")
+                        updateHeader(cardIndex).CardValue = Regex.Replace(updateHeader(cardIndex).CardValue, masterRegex, "")
 
-                        updateHeader(colIndex).CardComment = RTrim(Regex.Replace(updateHeader(colIndex).CardComment, masterRegex, ""))
+                        updateHeader(cardIndex).CardComment = RTrim(Regex.Replace(updateHeader(cardIndex).CardComment, masterRegex, ""))
 
                         ' This checks for "= " here, while the display loader checks for "="
                         ' alone. The inner test skips any card whose assignment is exactly "= ",
                         ' even HISTORY or COMMENT.
-                        If (InStr(updateHeader(colIndex).CardAssignment, "= ", CompareMethod.Text) < 1) Or (updateHeader(colIndex).CardName.ToLower = "history ") Or (updateHeader(colIndex).CardName.ToLower = "comment ") Then
+                        If (InStr(updateHeader(cardIndex).CardAssignment, "= ", CompareMethod.Text) < 1) Or (updateHeader(cardIndex).CardName.ToLower = "history ") Or (updateHeader(cardIndex).CardName.ToLower = "comment ") Then
                             ' Validate the length of the value relative to editability
-                            If updateHeader(colIndex).CardValue.Length >= 18 And updateHeader(colIndex).CardAssignment <> "= " Then
+                            If updateHeader(cardIndex).CardValue.Length >= 18 And updateHeader(cardIndex).CardAssignment <> "= " Then
                                 ' The new value is the 2 assignment characters plus the first 18
                                 ' value characters, i.e. 20 characters. The last 2 value
                                 ' characters are moved to the front of the comment.
-                                Dim tmpHeaderCardValue = updateHeader(colIndex).CardAssignment + updateHeader(colIndex).CardValue.Substring(0, 18)
-                                updateHeader(colIndex).CardComment = RTrim(updateHeader(colIndex).CardValue.Substring(18, updateHeader(colIndex).CardValue.Length - 18) + updateHeader(colIndex).CardComment)
-                                updateHeader(colIndex).CardValue = tmpHeaderCardValue
+                                Dim tmpHeaderCardValue = updateHeader(cardIndex).CardAssignment + updateHeader(cardIndex).CardValue.Substring(0, 18)
+                                updateHeader(cardIndex).CardComment = RTrim(updateHeader(cardIndex).CardValue.Substring(18, updateHeader(cardIndex).CardValue.Length - 18) + updateHeader(cardIndex).CardComment)
+                                updateHeader(cardIndex).CardValue = tmpHeaderCardValue
                             End If
                         End If
 
 
                         ' The compressed line joins name, value and comment without the assignment
                         ' characters, and trims both ends.
-                        fullEditableHeaderLine = LTrim(RTrim(updateHeader(colIndex).CardName + updateHeader(colIndex).CardValue + updateHeader(colIndex).CardComment))
-                        updateHeader(colIndex).CompressedHeaderLine = fullEditableHeaderLine
+                        fullEditableHeaderLine = LTrim(RTrim(updateHeader(cardIndex).CardName + updateHeader(cardIndex).CardValue + updateHeader(cardIndex).CardComment))
+                        updateHeader(cardIndex).CompressedHeaderLine = fullEditableHeaderLine
 
                         ' Only the library index and data type are recorded here; no cross-links
                         ' are set up.
@@ -799,11 +799,11 @@ Partial Public Class Form1
                         Dim libraryDataType As Integer = 0
                         If tlibraryIndex < 0 Then
 
-                            updateHeader(colIndex).libraryIndex = -1
-                            updateHeader(colIndex).FdataType = FITSdataType.isUnknown
+                            updateHeader(cardIndex).libraryIndex = -1
+                            updateHeader(cardIndex).FdataType = FITSdataType.isUnknown
                         Else
-                            updateHeader(colIndex).libraryIndex = tlibraryIndex
-                            updateHeader(colIndex).FdataType = fdt(tlibraryIndex).FDatatype
+                            updateHeader(cardIndex).libraryIndex = tlibraryIndex
+                            updateHeader(cardIndex).FdataType = fdt(tlibraryIndex).FDatatype
                             libraryDataType = fdt(tlibraryIndex).FDatatype
 
                         End If
@@ -819,10 +819,10 @@ Partial Public Class Form1
                             ' Unlike the display loader, END is counted here, so linesRead
                             ' includes the END card. With END as the 12th card, linesRead is 12
                             ' here and 11 after LoadValuesForDisplay.
-                            colIndex += 1UI
+                            cardIndex += 1UI
                             Exit For
                         Else
-                            colIndex += 1UI
+                            cardIndex += 1UI
                         End If
                     Next i
 
@@ -836,7 +836,7 @@ Partial Public Class Form1
                     End If
                 Else
                     'Set the length of the datablock
-                    fd(inIndex).linesRead = colIndex
+                    fd(inIndex).linesRead = cardIndex
                     ' If END falls inside a block, the rest of that block is consumed so the
                     ' stream sits at the first data byte. Because each block read asks for a full
                     ' 2,880 bytes, this is usually 0 unless a read came back short.
@@ -844,7 +844,7 @@ Partial Public Class Form1
                     numHeaderBytes = 0
                     ' Read to the end of the header
                     While numUnreadBytes > 0
-                        Dim numBytesRead As Integer = FITSheader.Read(headerBytes, numHeaderBytes, numUnreadBytes)
+                        Dim numBytesRead As Integer = fitsStream.Read(headerBytes, numHeaderBytes, numUnreadBytes)
 
                         ' End of File = Not Bytes Read
                         ' End of Header = end of block - compare header size (usually 2880)
@@ -871,7 +871,7 @@ Partial Public Class Form1
                     While numUnreadBytes > 0
                         ' Read can return a short count, so the data is read in a loop into
                         ' updateData at numHeaderBytes.
-                        Dim numBytesRead As Integer = FITSheader.Read(updateData, numHeaderBytes, numUnreadBytes)
+                        Dim numBytesRead As Integer = fitsStream.Read(updateData, numHeaderBytes, numUnreadBytes)
 
                         ' End of File = Not Bytes Read
 

@@ -490,11 +490,11 @@ Handles ExplorerBrowser.ViewEnumerationComplete
             MyBase.OnShown(e)
             ' A saved folder is used only if it still exists. An empty or missing path falls back
             ' to the Desktop.
-            If Not String.IsNullOrWhiteSpace(lastNavFiletb) Then
-                If Directory.Exists(lastNavFiletb) Then
+            If Not String.IsNullOrWhiteSpace(lastNavFolder) Then
+                If Directory.Exists(lastNavFolder) Then
                     ' A COMException from the shell during navigation is ignored, and the browser
                     ' stays where it was.
-                    ExplorerBrowser.Navigate(ShellFileSystemFolder.FromFolderPath(lastNavFiletb))
+                    ExplorerBrowser.Navigate(ShellFileSystemFolder.FromFolderPath(lastNavFolder))
                 Else
                     ExplorerBrowser.Navigate(KnownFolders.Desktop)
                 End If

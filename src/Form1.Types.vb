@@ -346,7 +346,7 @@ Friend Class BooleanCellEditorFW
     Public Delegate Sub SetTextCallback(ByVal text As String)
 
 
-    Public Structure FITSDataTypesFromFile2
+    Public Structure FITSDataTypesFromFile
         Dim IsAddable As Boolean
         Dim IsEditable As Boolean
         Dim IsRemovable As Boolean
