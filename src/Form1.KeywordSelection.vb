@@ -27,49 +27,49 @@ Partial Public Class Form1
         Const comma = ","
         Dim dictionary() As String
         Dim index = 0
-        Dim bss() As String
-        Dim peculiar = openquote + comma + openquote
+        Dim lineFields() As String
+        Dim fieldSeparator = openquote + comma + openquote
         NewLibKeywordCombo.Items.Clear()
         Try
             ' If executing_assembly is not yet set, the exception is caught, reported, and 0 is
             ' returned. A missing resource returns Nothing and also gives 0, with the combo left
             ' empty.
-            Dim aStream1 = executing_assembly.GetManifestResourceStream("TORDAREX.F4W2-Dictionary.txt")
-            If aStream1 IsNot Nothing Then
-                Dim iissourcereader As New IO.StreamReader(aStream1)
+            Dim dictionaryStream = executing_assembly.GetManifestResourceStream("TORDAREX.F4W2-Dictionary.txt")
+            If dictionaryStream IsNot Nothing Then
+                Dim dictionaryReader As New IO.StreamReader(dictionaryStream)
 
 
                 ' Nothing has been read yet, so rewinding puts the whole resource under ReadToEnd.
-                aStream1.Seek(0, System.IO.SeekOrigin.Begin)
+                dictionaryStream.Seek(0, System.IO.SeekOrigin.Begin)
 
 
 
-                dictionary = iissourcereader.ReadToEnd.Split(Environment.NewLine)
-                iissourcereader.Close()
+                dictionary = dictionaryReader.ReadToEnd.Split(Environment.NewLine)
+                dictionaryReader.Close()
                 If UBound(dictionary) > 6 Then
                     ReDim fdt(UBound(dictionary) - 7)
                     For ix = 7 To UBound(dictionary)
                         ' Fields are taken from the odd positions 1 to 33, 17 per line. The even
                         ' positions hold the separators and the text around the quoted values, so
                         ' a line with fewer fields throws and ends the load.
-                        bss = dictionary(ix).Split(peculiar)
-                        fdt(index).IsAddable = bss(1)
-                        fdt(index).IsEditable = bss(3)
-                        fdt(index).IsRemovable = bss(5)
-                        fdt(index).CanBeMultiple = bss(7)
-                        fdt(index).MultiKeyWords = bss(9)
-                        fdt(index).SameAs = LTrim(RTrim(bss(11)))
-                        fdt(index).Cardname = LTrim(RTrim(bss(13)))
-                        fdt(index).Ref = LTrim(RTrim(bss(15)))
-                        fdt(index).Status = LTrim(RTrim(bss(17)))
-                        fdt(index).HDU = LTrim(RTrim(bss(19)))
-                        fdt(index).Value = LTrim(RTrim(bss(21)))
-                        fdt(index).FormatMask = LTrim(RTrim(bss(23)))
-                        fdt(index).Range = LTrim(RTrim(bss(25)))
-                        fdt(index).Min = LTrim(RTrim(bss(27)))
-                        fdt(index).Max = LTrim(RTrim(bss(29)))
-                        fdt(index).Comment = LTrim(RTrim(bss(31)))
-                        fdt(index).Definition = LTrim(RTrim(bss(33)))
+                        lineFields = dictionary(ix).Split(fieldSeparator)
+                        fdt(index).IsAddable = lineFields(1)
+                        fdt(index).IsEditable = lineFields(3)
+                        fdt(index).IsRemovable = lineFields(5)
+                        fdt(index).CanBeMultiple = lineFields(7)
+                        fdt(index).MultiKeyWords = lineFields(9)
+                        fdt(index).SameAs = LTrim(RTrim(lineFields(11)))
+                        fdt(index).Cardname = LTrim(RTrim(lineFields(13)))
+                        fdt(index).Ref = LTrim(RTrim(lineFields(15)))
+                        fdt(index).Status = LTrim(RTrim(lineFields(17)))
+                        fdt(index).HDU = LTrim(RTrim(lineFields(19)))
+                        fdt(index).Value = LTrim(RTrim(lineFields(21)))
+                        fdt(index).FormatMask = LTrim(RTrim(lineFields(23)))
+                        fdt(index).Range = LTrim(RTrim(lineFields(25)))
+                        fdt(index).Min = LTrim(RTrim(lineFields(27)))
+                        fdt(index).Max = LTrim(RTrim(lineFields(29)))
+                        fdt(index).Comment = LTrim(RTrim(lineFields(31)))
+                        fdt(index).Definition = LTrim(RTrim(lineFields(33)))
                         ' The exact names are tested before the "date" substring test so that
                         ' "datetime" stays isDateTime. Any other value containing "date" becomes
                         ' isDate, and everything else, including an empty value, becomes
@@ -178,9 +178,9 @@ Partial Public Class Form1
         If Loading = True Then Exit Sub
 
         'sanity check prevents no-file loaded error
-        Dim bool1 As Boolean
-        bool1 = sanityCheck()
-        Dim ffilendx As Integer = 0
+        Dim headerLoaded As Boolean
+        headerLoaded = sanityCheck()
+        Dim headerIndex As Integer = 0
         Dim libKeywordNdx As Integer = 0
         Dim matchingKeyword As String = Nothing
 
@@ -197,29 +197,29 @@ Partial Public Class Form1
                 Call setLights("MP")
                 ' If sanityCheck fails, the property side and tooltips are still updated, but the
                 ' header lights keep their previous state.
-                If bool1 Then
+                If headerLoaded Then
                     ' A direct header match wins over a synonym match. A value of -1 in either
                     ' field means the keyword is not in the header.
                     If LibraryMappings(libKeywordNdx).FileIndex >= 0 Then
-                        ffilendx = LibraryMappings(libKeywordNdx).FileIndex
-                        If ffilendx <> HeaderValsOLV1.SelectedIndex And ffilendx >= 0 Then
-                            HeaderValsOLV1.SelectedIndex = ffilendx
+                        headerIndex = LibraryMappings(libKeywordNdx).FileIndex
+                        If headerIndex <> HeaderValsOLV1.SelectedIndex And headerIndex >= 0 Then
+                            HeaderValsOLV1.SelectedIndex = headerIndex
                             HeaderValsOLV1.SelectedItem.EnsureVisible()
                             HeaderValsOLV1.Refresh()
                         End If
                         Call setLights("MH")
                     ElseIf LibraryMappings(libKeywordNdx).AliasFileIndex >= 0 Then
-                        ffilendx = LibraryMappings(libKeywordNdx).AliasFileIndex
-                        If ffilendx <> HeaderValsOLV1.SelectedIndex And ffilendx >= 0 Then
-                            HeaderValsOLV1.SelectedIndex = ffilendx
+                        headerIndex = LibraryMappings(libKeywordNdx).AliasFileIndex
+                        If headerIndex <> HeaderValsOLV1.SelectedIndex And headerIndex >= 0 Then
+                            HeaderValsOLV1.SelectedIndex = headerIndex
                             HeaderValsOLV1.SelectedItem.EnsureVisible()
                             HeaderValsOLV1.Refresh()
                         End If
                         Call setLights("AH")
                     Else
-                        ffilendx = -1
-                        If ffilendx <> HeaderValsOLV1.SelectedIndex And ffilendx >= 0 Then
-                            HeaderValsOLV1.SelectedIndex = ffilendx
+                        headerIndex = -1
+                        If headerIndex <> HeaderValsOLV1.SelectedIndex And headerIndex >= 0 Then
+                            HeaderValsOLV1.SelectedIndex = headerIndex
                             HeaderValsOLV1.SelectedItem.EnsureVisible()
                             HeaderValsOLV1.Refresh()
                         End If
@@ -251,11 +251,11 @@ Partial Public Class Form1
 
         If Loading = True Then Exit Sub
         'sanity check prevents no-file loaded error
-        Dim bool1 As Boolean
-        bool1 = sanityCheck()
+        Dim headerLoaded As Boolean
+        headerLoaded = sanityCheck()
 
-        Dim ffilendx As Integer = 0
-        Dim libKeywordNdx As Integer = 0
+        Dim headerIndex As Integer = 0
+        Dim propertyIndex As Integer = 0
         Dim matchingKeyword As String = Nothing
 
         If NewLibKeywordCombo.SelectedIndex > 0 Then
@@ -264,12 +264,12 @@ Partial Public Class Form1
 
             ' A direct property link wins over a synonym link, and 0 means no link.
             If LibraryMappings(NewLibKeywordCombo.SelectedIndex).PropertyIndex > 0 Then
-                libKeywordNdx = LibraryMappings(NewLibKeywordCombo.SelectedIndex).PropertyIndex
-                If NewKeywordPropertyCombo.SelectedIndex <> libKeywordNdx Then NewKeywordPropertyCombo.SelectedIndex = libKeywordNdx
+                propertyIndex = LibraryMappings(NewLibKeywordCombo.SelectedIndex).PropertyIndex
+                If NewKeywordPropertyCombo.SelectedIndex <> propertyIndex Then NewKeywordPropertyCombo.SelectedIndex = propertyIndex
                 Call setLights("MP")
             ElseIf LibraryMappings(NewLibKeywordCombo.SelectedIndex).AliasPropertyIndex > 0 Then
-                libKeywordNdx = LibraryMappings(NewLibKeywordCombo.SelectedIndex).AliasPropertyIndex
-                If NewKeywordPropertyCombo.SelectedIndex <> libKeywordNdx Then NewKeywordPropertyCombo.SelectedIndex = libKeywordNdx
+                propertyIndex = LibraryMappings(NewLibKeywordCombo.SelectedIndex).AliasPropertyIndex
+                If NewKeywordPropertyCombo.SelectedIndex <> propertyIndex Then NewKeywordPropertyCombo.SelectedIndex = propertyIndex
                 Call setLights("AP")
             Else
                 ' Entry 0 of the property combo is the one shown when the keyword has no image
@@ -279,27 +279,27 @@ Partial Public Class Form1
             End If
             toolTip1.SetToolTip(NewKeywordPropertyCombo, NewKeywordPropertyCombo.SelectedItem.ToString() + "-" + PropertyMappings(NewKeywordPropertyCombo.SelectedIndex).Source & Environment.NewLine + PropertyMappings(NewKeywordPropertyCombo.SelectedIndex).Meaning)
 
-            If bool1 Then
+            If headerLoaded Then
                 If LibraryMappings(NewLibKeywordCombo.SelectedIndex).FileIndex >= 0 Then
-                    ffilendx = LibraryMappings(NewLibKeywordCombo.SelectedIndex).FileIndex
-                    If ffilendx <> HeaderValsOLV1.SelectedIndex And ffilendx >= 0 Then
-                        HeaderValsOLV1.SelectedIndex = ffilendx
+                    headerIndex = LibraryMappings(NewLibKeywordCombo.SelectedIndex).FileIndex
+                    If headerIndex <> HeaderValsOLV1.SelectedIndex And headerIndex >= 0 Then
+                        HeaderValsOLV1.SelectedIndex = headerIndex
                         HeaderValsOLV1.SelectedItem.EnsureVisible()
                         HeaderValsOLV1.Refresh()
                     End If
                     Call setLights("MH")
                 ElseIf LibraryMappings(NewLibKeywordCombo.SelectedIndex).AliasFileIndex >= 0 Then
-                    ffilendx = LibraryMappings(NewLibKeywordCombo.SelectedIndex).AliasFileIndex
-                    If ffilendx <> HeaderValsOLV1.SelectedIndex And ffilendx >= 0 Then
-                        HeaderValsOLV1.SelectedIndex = ffilendx
+                    headerIndex = LibraryMappings(NewLibKeywordCombo.SelectedIndex).AliasFileIndex
+                    If headerIndex <> HeaderValsOLV1.SelectedIndex And headerIndex >= 0 Then
+                        HeaderValsOLV1.SelectedIndex = headerIndex
                         HeaderValsOLV1.SelectedItem.EnsureVisible()
                         HeaderValsOLV1.Refresh()
                     End If
                     Call setLights("AH")
                 Else
-                    ffilendx = -1
-                    If ffilendx <> HeaderValsOLV1.SelectedIndex And ffilendx >= 0 Then
-                        HeaderValsOLV1.SelectedIndex = ffilendx
+                    headerIndex = -1
+                    If headerIndex <> HeaderValsOLV1.SelectedIndex And headerIndex >= 0 Then
+                        HeaderValsOLV1.SelectedIndex = headerIndex
                         HeaderValsOLV1.SelectedItem.EnsureVisible()
                         HeaderValsOLV1.Refresh()
                     End If
@@ -319,7 +319,7 @@ Partial Public Class Form1
     Sub setupFromHeader()
         Dim matchingKeyword As String = Nothing
         Dim libIndex As Integer
-        Dim libKeyWordNdx As Integer
+        Dim propertyIndex As Integer
 
         'sanity check prevents no-file loaded error
         If Not sanityCheck() Then Exit Sub
@@ -354,16 +354,16 @@ Partial Public Class Form1
 
             '. --------------- Set propertyCombo index according to libraryIndex '
             If LibraryMappings(libIndex).PropertyIndex > 0 Then
-                libKeyWordNdx = LibraryMappings(libIndex).PropertyIndex
-                If NewKeywordPropertyCombo.SelectedIndex <> libKeyWordNdx Then NewKeywordPropertyCombo.SelectedIndex = libKeyWordNdx
+                propertyIndex = LibraryMappings(libIndex).PropertyIndex
+                If NewKeywordPropertyCombo.SelectedIndex <> propertyIndex Then NewKeywordPropertyCombo.SelectedIndex = propertyIndex
                 Call setLights("MP")
             ElseIf LibraryMappings(libIndex).AliasPropertyIndex > 0 Then
-                libKeyWordNdx = LibraryMappings(libIndex).AliasPropertyIndex
-                If NewKeywordPropertyCombo.SelectedIndex <> libKeyWordNdx Then NewKeywordPropertyCombo.SelectedIndex = libKeyWordNdx
+                propertyIndex = LibraryMappings(libIndex).AliasPropertyIndex
+                If NewKeywordPropertyCombo.SelectedIndex <> propertyIndex Then NewKeywordPropertyCombo.SelectedIndex = propertyIndex
                 Call setLights("AP")
             Else
-                libKeyWordNdx = 0
-                If NewKeywordPropertyCombo.SelectedIndex <> libKeyWordNdx Then NewKeywordPropertyCombo.SelectedIndex = libKeyWordNdx
+                propertyIndex = 0
+                If NewKeywordPropertyCombo.SelectedIndex <> propertyIndex Then NewKeywordPropertyCombo.SelectedIndex = propertyIndex
                 Call setLights("NP")
             End If
             toolTip1.SetToolTip(NewKeywordPropertyCombo, NewKeywordPropertyCombo.SelectedItem.ToString() + "-" + PropertyMappings(NewKeywordPropertyCombo.SelectedIndex).Source & Environment.NewLine + PropertyMappings(NewKeywordPropertyCombo.SelectedIndex).Meaning)
@@ -451,7 +451,7 @@ Partial Public Class Form1
     '. update table or from header table
     Private Function findInFileHeader(keyword As String, whichOne As Integer, FirstKeyword As String, Optional hops As Integer = 0) As Integer
 
-        Dim libindex As Integer = -1
+        Dim headerIndex As Integer = -1
         Try
             ' A whichOne of 0 searches the loaded file header with a synonym fallback through fdt
             ' SameAs. Any other value searches updateHeader by name only. Names compare
@@ -460,47 +460,47 @@ Partial Public Class Form1
             If whichOne = 0 Then
                 For ix = 0 To singleFileHeader.Count - 1
                     If StrComp(RTrim(keyword), RTrim(singleFileHeader(ix).CardName), CompareMethod.Text) = 0 Then
-                        libindex = ix
+                        headerIndex = ix
                         Exit For
                     End If
                 Next
                 ' also check alias
-                If libindex < 0 Then
-                    Dim ndx As Integer = -1
-                    ndx = findKeywordDefinition(RTrim(keyword))
-                    If ndx >= 0 Then
-                        Dim ndxfound As Integer = -1
-                        If Not String.IsNullOrEmpty(fdt(ndx).SameAs) Then
-                            Dim aliads As String = fdt(ndx).SameAs
-                            Dim asString As String = Nothing
-                            If Not String.IsNullOrEmpty(aliads) Then
-                                asString = RTrim(aliads)
+                If headerIndex < 0 Then
+                    Dim definitionIndex As Integer = -1
+                    definitionIndex = findKeywordDefinition(RTrim(keyword))
+                    If definitionIndex >= 0 Then
+                        Dim aliasHeaderIndex As Integer = -1
+                        If Not String.IsNullOrEmpty(fdt(definitionIndex).SameAs) Then
+                            Dim aliasKeyword As String = fdt(definitionIndex).SameAs
+                            Dim trimmedAlias As String = Nothing
+                            If Not String.IsNullOrEmpty(aliasKeyword) Then
+                                trimmedAlias = RTrim(aliasKeyword)
                                 ' Stops the synonym chain when it leads back to the keyword the
                                 ' search started from, or when it has taken more hops than the
                                 ' library has entries, which only a loop can; Exit Try leaves the
                                 ' result at -1.
-                                If asString = FirstKeyword Or hops >= fdt.Length Then Exit Try
-                                ndxfound = findInFileHeader(asString, whichOne, FirstKeyword, hops + 1)
+                                If trimmedAlias = FirstKeyword Or hops >= fdt.Length Then Exit Try
+                                aliasHeaderIndex = findInFileHeader(trimmedAlias, whichOne, FirstKeyword, hops + 1)
                             End If
                         End If
                         ' Stays -1 when the dictionary entry has no synonym.
-                        libindex = ndxfound
+                        headerIndex = aliasHeaderIndex
                     End If
                 End If
             Else
                 For ix = 0 To updateHeader.Count - 1
                     If StrComp(RTrim(keyword), RTrim(updateHeader(ix).CardName), CompareMethod.Text) = 0 Then
-                        libindex = ix
+                        headerIndex = ix
                         Exit For
                     End If
                 Next
             End If
         Catch ex As Exception
-            libindex = -1
+            headerIndex = -1
             displayMessage("Error caught during header search: " + ex.Message, False, True)
         End Try
 
-        Return libindex
+        Return headerIndex
     End Function
 
     ''' <summary>
@@ -508,7 +508,7 @@ Partial Public Class Form1
     ''' position, or -1 when none matches or an error is shown.
     ''' </summary>
     Private Function findMatchInFileHeader(modListPtr As Integer, whichOne As Integer) As Integer
-        Dim libindex As Integer = -1
+        Dim headerIndex As Integer = -1
         ' This read is outside the Try, so a modListPtr outside ModList raises to the caller
         ' instead of returning -1.
         Dim compressedTarget As String = ModList(modListPtr).CompressedTarget
@@ -520,7 +520,7 @@ Partial Public Class Form1
                     ' exactly, although letter case need not.
                     Dim compressedSource = LTrim(RTrim(singleFileHeader(ix).CardName + singleFileHeader(ix).CardValue + singleFileHeader(ix).CardComment))
                     If StrComp(compressedTarget, compressedSource, CompareMethod.Text) = 0 Then
-                        libindex = ix
+                        headerIndex = ix
                         Exit For
                     End If
                 Next
@@ -531,7 +531,7 @@ Partial Public Class Form1
                     ' gap are never compared.
                     If updateHeader(ix).CardName Is Nothing Then Exit For
                     If StrComp(compressedTarget, compressedSource, CompareMethod.Text) = 0 Then
-                        libindex = ix
+                        headerIndex = ix
                         Exit For
                     End If
                 Next
@@ -539,9 +539,9 @@ Partial Public Class Form1
         Catch ex As Exception
             ' Errors here are shown in a modal box and yield -1.
             MessageBox.Show("Unknown Error: " + ex.Message, "TORDAREX - Search header for update", MessageBoxButtons.OK)
-            libindex = -1
+            headerIndex = -1
         End Try
-        Return libindex
+        Return headerIndex
     End Function
 
 #End Region

@@ -21,7 +21,7 @@ Partial Public Class Form1
         findMatchInFileHeader = -1
         ' modListPtr must be a valid index into ModList. Anything else raises an error, which the
         ' handler below turns into a message box and a result of -1.
-        Dim x As String = ModList(modListPtr).RawHeaderLine
+        Dim targetLine As String = ModList(modListPtr).RawHeaderLine
         Try
             If whichOne = 0 Then 'looking in original header
                 For I As Integer = 0 To singleFileHeader.Count - 1
@@ -29,7 +29,7 @@ Partial Public Class Form1
                     ' RawHeaderLine must be built the same way to compare equal. The comparison
                     ' ignores case.
                     Dim headerLine As String = LTrim(RTrim(singleFileHeader(I).CardName & singleFileHeader(I).CardValue & singleFileHeader(I).CardComment))
-                    If StrComp(x, headerLine, CompareMethod.Text) = 0 Then
+                    If StrComp(targetLine, headerLine, CompareMethod.Text) = 0 Then
                         findMatchInFileHeader = I
                         Exit For
                     End If
@@ -40,7 +40,7 @@ Partial Public Class Form1
                     ' Update entries end at the first one with no CardName. Later slots are not
                     ' searched even when UpdateCount is larger.
                     If updateHeader(I).CardName Is Nothing Then Exit For
-                    If StrComp(x, headerLine, CompareMethod.Text) = 0 Then
+                    If StrComp(targetLine, headerLine, CompareMethod.Text) = 0 Then
                         findMatchInFileHeader = I
                         Exit For
                     End If
@@ -87,7 +87,7 @@ Partial Public Class Form1
     Private Function findInPropertyList(ByVal inKeyword As String, ByVal firstKeyword As String, ByRef recurseLevel As Integer) As Integer
         'finds the inKeyword in the Keyword mapping list
         findInPropertyList = -1
-        Dim x As String = Nothing
+        Dim propertyKeyword As String = Nothing
         Dim originalKeyword As String = inKeyword
         ' An empty keyword falls back to firstKeyword. It is still compared against firstKeyword
         ' below as the original empty value.
@@ -100,9 +100,9 @@ Partial Public Class Form1
                 ' The bound comes from the combo but the index goes into PropertyMappings, so both
                 ' must hold the same entries in the same order. Entry 0 is the blank one.
                 For I As Integer = 1 To NewKeywordPropertyCombo.Items.Count - 1 'First Keyword is blank to allow no match
-                    x = PropertyMappings(I).Keyword
-                    x = LTrim(RTrim(x))
-                    If StrComp(x, inKeyword, CompareMethod.Text) = 0 Then
+                    propertyKeyword = PropertyMappings(I).Keyword
+                    propertyKeyword = LTrim(RTrim(propertyKeyword))
+                    If StrComp(propertyKeyword, inKeyword, CompareMethod.Text) = 0 Then
                         findInPropertyList = I
                         Exit For
                     End If
@@ -112,13 +112,13 @@ Partial Public Class Form1
                 ' leads back to firstKeyword stops there, and one with more hops than the library
                 ' has entries, which can only be a loop, stops too.
                 If findInPropertyList < 0 And recurseLevel >= 0 And recurseLevel < fdt.Length And originalKeyword <> firstKeyword Then
-                    Dim fl As Integer
-                    fl = findKeywordInLibrary(inKeyword) ' Sets up default SAME_AS information
+                    Dim libraryIndex As Integer
+                    libraryIndex = findKeywordInLibrary(inKeyword) ' Sets up default SAME_AS information
                     ' Library entry 0 is never treated as found, which matches the blank first
                     ' entry in the combos.
-                    If fl > 0 Then ' Keyword found entry in LIBRARY
+                    If libraryIndex > 0 Then ' Keyword found entry in LIBRARY
                         ' Does it have a SAME_AS entry to inherit metadata
-                        Dim sameAs As String = LTrim(RTrim(fdt(fl).SameAs))
+                        Dim sameAs As String = LTrim(RTrim(fdt(libraryIndex).SameAs))
                         If Not String.IsNullOrEmpty(sameAs) Then ' This one definitely has a SAME_AS entry
                             ' recurseLevel is ByRef, so the caller gets back the number of SAME_AS
                             ' hops taken.
@@ -139,7 +139,7 @@ Partial Public Class Form1
     Private Function findInLibraryList(ByVal inKeyword As String) As Integer
         'finds the Keyword in the LIBRARY
         findInLibraryList = -1
-        Dim x As String = Nothing
+        Dim libraryKeyword As String = Nothing
 
         Try
             inKeyword = LTrim(RTrim(inKeyword))
@@ -147,8 +147,8 @@ Partial Public Class Form1
                 ' Same pairing rule as findInPropertyList: the combo count bounds the loop and the
                 ' index goes into fdt.
                 For I As Integer = 1 To NewLibKeywordCombo.Items.Count - 1 'First Keyword is blank to allow no match
-                    x = LTrim(RTrim(fdt(I).CardName))
-                    If StrComp(x, inKeyword, CompareMethod.Text) = 0 Then
+                    libraryKeyword = LTrim(RTrim(fdt(I).CardName))
+                    If StrComp(libraryKeyword, inKeyword, CompareMethod.Text) = 0 Then
                         findInLibraryList = I
                         Exit For
                     End If
