@@ -42,12 +42,12 @@ Partial Public Class Form1
                         'Didn't find it on File Header must insert new record
 
                         'Check if New Header Space is sufficient
-                        Dim w As Long
+                        Dim freeSlots As Long
                         ' Each 2880-byte header block holds 36 records of 80 characters. For
-                        ' example, 2 blocks give 72 slots, and with 72 lines read w is 0, so one
-                        ' block is added before inserting.
-                        w = (fd(fileIndex).NewHeaderCount * 36) - fd(fileIndex).linesRead
-                        If w < 1 Then
+                        ' example, 2 blocks give 72 slots, and with 72 lines read freeSlots is 0, so
+                        ' one block is added before inserting.
+                        freeSlots = (fd(fileIndex).NewHeaderCount * 36) - fd(fileIndex).linesRead
+                        If freeSlots < 1 Then
                             'need to expand header
                             fd(fileIndex).NewHeaderCount += 1
                             fd(fileIndex).headerSize += HeaderSize
@@ -131,11 +131,12 @@ Partial Public Class Form1
                         lastRunStats.RecordsDeleted += 1
                         lastRunStats.totalUpdatesApplied += 1
                         ' Shrink once the records fit in one block fewer. With 3 blocks and 72
-                        ' lines, x2 is 2.0, so the header drops to 2 blocks. At 73 lines x2 is
-                        ' about 2.03 and it stays at 3. Only one block is removed per delete.
-                        Dim x2 As Double = fd(fileIndex).linesRead / 36
+                        ' lines, blocksUsed is 2.0, so the header drops to 2 blocks. At 73 lines
+                        ' blocksUsed is about 2.03 and it stays at 3. Only one block is removed per
+                        ' delete.
+                        Dim blocksUsed As Double = fd(fileIndex).linesRead / 36
                         'Test here if we can shrink the Header
-                        If x2 <= fd(fileIndex).NewHeaderCount - 1 Then
+                        If blocksUsed <= fd(fileIndex).NewHeaderCount - 1 Then
                             'Header can be shrunk
                             fd(fileIndex).NewHeaderCount -= 1
                             fd(fileIndex).headerSize -= HeaderSize
@@ -207,17 +208,17 @@ Partial Public Class Form1
         CardComment = RTrim(updateHeader(inIndex).CardComment).PadRight(50)
 
 
-        Dim foundKeyword As Integer
-        foundKeyword = findKeywordInLibrary(CardName)
+        Dim libraryIndex As Integer
+        libraryIndex = findKeywordInLibrary(CardName)
         ' A library index of 0 is treated the same as not found, so those values are
         ' left-justified.
-        If foundKeyword > 0 Then
+        If libraryIndex > 0 Then
             ' String, date and unknown types are left-justified. Every other library type is
             ' right-justified in its 20 columns.
-            If fdt(foundKeyword).FDatatype = FITSdataType.isString Or
-                    fdt(foundKeyword).FDatatype = FITSdataType.isDate Or
-                    fdt(foundKeyword).FDatatype = FITSdataType.isDateTime Or
-                    fdt(foundKeyword).FDatatype = FITSdataType.isUnknown Then
+            If fdt(libraryIndex).FDatatype = FITSdataType.isString Or
+                    fdt(libraryIndex).FDatatype = FITSdataType.isDate Or
+                    fdt(libraryIndex).FDatatype = FITSdataType.isDateTime Or
+                    fdt(libraryIndex).FDatatype = FITSdataType.isUnknown Then
                 CardValue = LTrim(RTrim(updateHeader(inIndex).CardValue)).PadRight(20)
             Else
                 CardValue = LTrim(RTrim(updateHeader(inIndex).CardValue)).PadLeft(20)
@@ -332,9 +333,7 @@ Partial Public Class Form1
 
         'Concatenate each header line into one long byte array
 
-        Dim x As Integer = fd(fdIndex).linesRead - 1
-
-        For y As Integer = 0 To x
+        For y As Integer = 0 To fd(fdIndex).linesRead - 1
             strLine = updateHeader(y).RawHeaderLine
             bytesLine = enc.GetBytes(strLine)
             ' Exactly 80 bytes are copied per record. Each RawHeaderLine must encode to at least
@@ -346,7 +345,7 @@ Partial Public Class Form1
 
     End Function
 
-    Shared Function ByteToStrArray(ByVal byt As Byte()) As String
+    Shared Function ByteArrayToStr(ByVal byt As Byte()) As String
 
         Dim enc As New UTF8Encoding
         Return enc.GetString(byt)
@@ -359,7 +358,7 @@ Partial Public Class Form1
 
     End Function
 
-    Private Sub LoadCompleteFile(ByVal infile As String, ByVal outFile As String)
+    Private Sub CopyCompleteFile(ByVal infile As String, ByVal outFile As String)
 
         Using fsSource = New FileStream(infile, FileMode.Open, FileAccess.Read)
 

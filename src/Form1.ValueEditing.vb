@@ -30,12 +30,12 @@ Partial Public Class Form1
         Dim vertScrollBarWidth As Integer = SystemInformation.VerticalScrollBarWidth
         ' The comment editor's width comes from commentLengthValue, not from the cell, so it can
         ' extend past the cell's own width.
-        Dim editorCoW = New System.Drawing.Rectangle(e.CellBounds.X + leftMarg, e.CellBounds.Y + topMarg,
+        Dim commentEditorBounds = New System.Drawing.Rectangle(e.CellBounds.X + leftMarg, e.CellBounds.Y + topMarg,
                                                      commentLengthValue - leftMarg, e.CellBounds.Height + vertMarg)
         ' The value editor is made one scroll bar wider than the value column. Text boxes take that width
         ' back off. For example, a 150 pixel column with a 17 pixel scroll bar gives 150 - 2 + 17
         ' = 165 for spin editors and 148 for text boxes.
-        Dim editorCoV = New System.Drawing.Rectangle(e.CellBounds.X + leftMarg, e.CellBounds.Y + topMarg,
+        Dim valueEditorBounds = New System.Drawing.Rectangle(e.CellBounds.X + leftMarg, e.CellBounds.Y + topMarg,
                                                      eValue.Width - leftMarg + vertScrollBarWidth, e.CellBounds.Height + vertMarg)
 
         If String.IsNullOrEmpty(EditString) Then EditString = ""
@@ -56,7 +56,7 @@ Partial Public Class Form1
                 Dim eComTemp As String = EditEntryList(0).eComment
                 Dim tbTxC As New TextBox()
                 tbTxC.MaxLength = 50
-                tbTxC.Bounds = editorCoW
+                tbTxC.Bounds = commentEditorBounds
                 tbTxC.Text = eComTemp
                 e.Control = tbTxC
 
@@ -65,8 +65,8 @@ Partial Public Class Form1
                 Dim eValTemp As String = EditEntryList(0).eValue
                 Dim tbTx As New TextBox()
                 tbTx.MaxLength = 20
-                editorCoV.Width = editorCoV.Width - vertScrollBarWidth
-                tbTx.Bounds = editorCoV
+                valueEditorBounds.Width = valueEditorBounds.Width - vertScrollBarWidth
+                tbTx.Bounds = valueEditorBounds
                 tbTx.Text = eValTemp
                 e.Control = tbTx
 
@@ -78,7 +78,7 @@ Partial Public Class Form1
                 thisEdit.editWidth = 2
                 ' ldtp is one picker shared by every edit. CellEditValidating recognises it by
                 ' reference and reads its Text rather than NewValue.
-                ldtp.Bounds = editorCoV
+                ldtp.Bounds = valueEditorBounds
                 Try
                     ldtp.Format = DateTimePickerFormat.Custom
                     ldtp.CustomFormat = Me.DateTimeFormat
@@ -103,7 +103,7 @@ Partial Public Class Form1
                 DTP.Format = DateTimePickerFormat.Custom
                 DTP.CustomFormat = Me.DateFormat
                 DTP.Value = CDate(EditString)
-                DTP.Bounds = editorCoV
+                DTP.Bounds = valueEditorBounds
                 newEditor = DTP
                 e.Control = newEditor
             ElseIf ((inType = FITSdataType.isReal) And CBE.Checked = False) Then
@@ -138,14 +138,14 @@ Partial Public Class Form1
                     .Value = FitFloat
                 End With
                 newEditor = fce
-                newEditor.Bounds = editorCoV
+                newEditor.Bounds = valueEditorBounds
                 e.Control = newEditor
             ElseIf ((inType = FITSdataType.isReal) And CBE.Checked = True) Then
                 Dim eValTemp As String = EditEntryList(0).eValue
                 Dim tbTx As New TextBox()
                 tbTx.MaxLength = 20
-                editorCoV.Width = editorCoV.Width - vertScrollBarWidth
-                tbTx.Bounds = editorCoV
+                valueEditorBounds.Width = valueEditorBounds.Width - vertScrollBarWidth
+                tbTx.Bounds = valueEditorBounds
                 tbTx.Text = eValTemp
                 e.Control = tbTx
             ElseIf (inType = FITSdataType.isUInt) Then
@@ -176,37 +176,37 @@ Partial Public Class Form1
                 uiud.Value = FitUInt
 
                 newEditor = uiud
-                newEditor.Bounds = editorCoV
+                newEditor.Bounds = valueEditorBounds
                 e.Control = newEditor
 
             ElseIf (inType = FITSdataType.isInt) Then
 
 
                 If EditString = "" Then EditString = "0"
-                Dim uiud As New IntUpDownFW
+                Dim intUpDown As New IntUpDownFW
                 Dim vMin As Int32
                 Dim vMax As Int32
                 ' A text value, which does not convert, starts the editor at 0 or the bound nearest it.
-                Dim FitUInt As Int32
+                Dim FitInt As Int32
                 Try
-                    FitUInt = CType(EditString, Int32)
+                    FitInt = CType(EditString, Int32)
                 Catch ex As Exception
                 End Try
                 Try
                     If Not String.IsNullOrWhiteSpace(fdt(libind).Min) Then vMin = fdt(libind).Min Else vMin = -999999
                     If Not String.IsNullOrWhiteSpace(fdt(libind).Max) Then vMax = fdt(libind).Max Else vMax = 999999
                 Catch ex As Exception
-                    uiud.Minimum = -99999
-                    uiud.Maximum = 99999
+                    intUpDown.Minimum = -99999
+                    intUpDown.Maximum = 99999
                 End Try
 
-                ' The Int32 overload is chosen. FitUInt is clamped into [vMin, vMax] before it
+                ' The Int32 overload is chosen. FitInt is clamped into [vMin, vMax] before it
                 ' becomes Value.
-                fixValueRanges(uiud, vMin, vMax, FitUInt)
-                uiud.DecimalPlaces = 0
-                uiud.Value = FitUInt
-                newEditor = uiud
-                newEditor.Bounds = editorCoV
+                fixValueRanges(intUpDown, vMin, vMax, FitInt)
+                intUpDown.DecimalPlaces = 0
+                intUpDown.Value = FitInt
+                newEditor = intUpDown
+                newEditor.Bounds = valueEditorBounds
                 e.Control = newEditor
             ElseIf (inType = FITSdataType.IsBoolean) Then
                 Dim ival As Integer
@@ -229,7 +229,7 @@ Partial Public Class Form1
                     .Value = CUInt(ival)
                 End With
                 newEditor = uiud
-                newEditor.Bounds = editorCoV
+                newEditor.Bounds = valueEditorBounds
 
                 e.Control = newEditor
             End If
@@ -250,7 +250,7 @@ Partial Public Class Form1
                     Dim eComTemp As String = EditEntryList(0).eComment
                     Dim tbTxC As New TextBox()
                     tbTxC.MaxLength = 50
-                    tbTxC.Bounds = editorCoW
+                    tbTxC.Bounds = commentEditorBounds
                     tbTxC.Text = eComTemp
                     e.Control = tbTxC
 
@@ -260,8 +260,8 @@ Partial Public Class Form1
                     Dim eValTemp As String = EditEntryList(0).eValue
                     Dim tbTx As New TextBox()
                     tbTx.MaxLength = 20
-                    editorCoV.Width = editorCoV.Width - vertScrollBarWidth
-                    tbTx.Bounds = editorCoV
+                    valueEditorBounds.Width = valueEditorBounds.Width - vertScrollBarWidth
+                    tbTx.Bounds = valueEditorBounds
                     tbTx.Text = eValTemp
                     e.Control = tbTx
 
@@ -272,7 +272,7 @@ Partial Public Class Form1
                     ldtp.CustomFormat = Me.DateTimeFormat
                     ldtp.Value = CDate(EditString)
                     newEditor = ldtp
-                    newEditor.Bounds = editorCoV
+                    newEditor.Bounds = valueEditorBounds
                     e.Control = newEditor
                 ElseIf (FDTUnknown = FITSdataType.isReal) Then
 
@@ -287,41 +287,41 @@ Partial Public Class Form1
                         .Value = FitFloat
                     End With
                     newEditor = fce
-                    newEditor.Bounds = editorCoV
+                    newEditor.Bounds = valueEditorBounds
                     e.Control = newEditor
                 ElseIf (FDTUnknown = FITSdataType.isUInt) Then
 
 
                     Dim FitUInt As UInt32 = CType(EditString, UInteger)
-                    Dim uiuplimit As UInt32 = 0
-                    Dim uimaxlimit As UInt32 = 9999999
+                    Dim lowerLimit As UInt32 = 0
+                    Dim upperLimit As UInt32 = 9999999
                     Dim uiud As New UintUpDownFW
-                    uiud.Minimum = uiuplimit
-                    uiud.Maximum = uimaxlimit
+                    uiud.Minimum = lowerLimit
+                    uiud.Maximum = upperLimit
 
-                    fixValueRanges(uiud, uiuplimit, uimaxlimit, FitUInt)
+                    fixValueRanges(uiud, lowerLimit, upperLimit, FitUInt)
                     uiud.DecimalPlaces = 0
                     uiud.Value = FitUInt
 
                     newEditor = uiud
-                    newEditor.Bounds = editorCoV
+                    newEditor.Bounds = valueEditorBounds
                     e.Control = newEditor
 
                 ElseIf (FDTUnknown = FITSdataType.isInt) Then
 
 
-                    Dim FitUInt As Int32 = CType(EditString, Int32)
-                    Dim uiuplimit As Int32 = -9999999
-                    Dim uimaxlimit As Int32 = 9999999
-                    Dim uiud As New IntUpDownFW
-                    uiud.Minimum = uiuplimit
-                    uiud.Maximum = uimaxlimit
+                    Dim FitInt As Int32 = CType(EditString, Int32)
+                    Dim lowerLimit As Int32 = -9999999
+                    Dim upperLimit As Int32 = 9999999
+                    Dim intUpDown As New IntUpDownFW
+                    intUpDown.Minimum = lowerLimit
+                    intUpDown.Maximum = upperLimit
 
-                    fixValueRanges(uiud, uiuplimit, uimaxlimit, FitUInt)
-                    uiud.DecimalPlaces = 0
-                    uiud.Value = FitUInt
-                    newEditor = uiud
-                    newEditor.Bounds = editorCoV
+                    fixValueRanges(intUpDown, lowerLimit, upperLimit, FitInt)
+                    intUpDown.DecimalPlaces = 0
+                    intUpDown.Value = FitInt
+                    newEditor = intUpDown
+                    newEditor.Bounds = valueEditorBounds
                     e.Control = newEditor
                 ElseIf (FDTUnknown = FITSdataType.IsBoolean) Then
                     Dim ival As Integer
@@ -339,7 +339,7 @@ Partial Public Class Form1
                         .Value = CUInt(ival)
                     End With
                     newEditor = uiud
-                    newEditor.Bounds = editorCoV
+                    newEditor.Bounds = valueEditorBounds
                     e.Control = newEditor
                 End If
             End If
@@ -351,19 +351,19 @@ Partial Public Class Form1
     ''' through ByRef. Callers assign Value afterwards. For example, min 0, max 100 and value 150
     ''' give bounds 0..100 and value 100.
     ''' </summary>
-    Public Sub fixValueRanges(ByRef inFce As FloatCellEditorFW, keyWordMin As Double, keyWordMax As Double, ByRef inValue As Double)
+    Public Sub fixValueRanges(ByRef editor As FloatCellEditorFW, keyWordMin As Double, keyWordMax As Double, ByRef inValue As Double)
 
-        If Convert.ToDouble(inFce.Minimum) <> keyWordMin Then inFce.Minimum = keyWordMin
-        If Convert.ToDouble(inFce.Maximum) <> keyWordMax Then inFce.Maximum = keyWordMax
+        If Convert.ToDouble(editor.Minimum) <> keyWordMin Then editor.Minimum = keyWordMin
+        If Convert.ToDouble(editor.Maximum) <> keyWordMax Then editor.Maximum = keyWordMax
         If inValue < keyWordMin Then inValue = keyWordMin
         If inValue > keyWordMax Then inValue = keyWordMax
 
 
     End Sub
-    Public Sub fixValueRanges(ByRef inFce As UintUpDownFW, keyWordMin As UInt16, keyWordMax As UInt16, ByRef inValue As UInt16)
+    Public Sub fixValueRanges(ByRef editor As UintUpDownFW, keyWordMin As UInt16, keyWordMax As UInt16, ByRef inValue As UInt16)
 
-        If inFce.Minimum <> keyWordMin Then inFce.Minimum = keyWordMin
-        If inFce.Maximum <> keyWordMax Then inFce.Maximum = keyWordMax
+        If editor.Minimum <> keyWordMin Then editor.Minimum = keyWordMin
+        If editor.Maximum <> keyWordMax Then editor.Maximum = keyWordMax
         If inValue < keyWordMin Then inValue = keyWordMin
         If inValue > keyWordMax Then inValue = keyWordMax
 
@@ -371,46 +371,46 @@ Partial Public Class Form1
     End Sub
 
 
-    Public Sub fixValueRanges(ByRef inFce As IntUpDownFW, keyWordMin As Int16, keyWordMax As Int16, ByRef inValue As Int16)
+    Public Sub fixValueRanges(ByRef editor As IntUpDownFW, keyWordMin As Int16, keyWordMax As Int16, ByRef inValue As Int16)
 
-        If inFce.Minimum <> keyWordMin Then inFce.Minimum = keyWordMin
-        If inFce.Maximum <> keyWordMax Then inFce.Maximum = keyWordMax
+        If editor.Minimum <> keyWordMin Then editor.Minimum = keyWordMin
+        If editor.Maximum <> keyWordMax Then editor.Maximum = keyWordMax
         If inValue < keyWordMin Then inValue = keyWordMin
         If inValue > keyWordMax Then inValue = keyWordMax
 
 
     End Sub
-    Public Sub fixValueRanges(ByRef inFce As IntUpDownFW, keyWordMin As Int32, keyWordMax As Int32, ByRef inValue As Int32)
+    Public Sub fixValueRanges(ByRef editor As IntUpDownFW, keyWordMin As Int32, keyWordMax As Int32, ByRef inValue As Int32)
 
-        If inFce.Minimum <> keyWordMin Then inFce.Minimum = keyWordMin
-        If inFce.Maximum <> keyWordMax Then inFce.Maximum = keyWordMax
+        If editor.Minimum <> keyWordMin Then editor.Minimum = keyWordMin
+        If editor.Maximum <> keyWordMax Then editor.Maximum = keyWordMax
         If inValue < keyWordMin Then inValue = keyWordMin
         If inValue > keyWordMax Then inValue = keyWordMax
 
 
     End Sub
-    Public Sub fixValueRanges(ByRef inFce As UintUpDownFW, keyWordMin As UInt32, keyWordMax As UInt32, ByRef inValue As UInt32)
+    Public Sub fixValueRanges(ByRef editor As UintUpDownFW, keyWordMin As UInt32, keyWordMax As UInt32, ByRef inValue As UInt32)
 
-        If inFce.Minimum <> keyWordMin Then inFce.Minimum = keyWordMin
-        If inFce.Maximum <> keyWordMax Then inFce.Maximum = keyWordMax
+        If editor.Minimum <> keyWordMin Then editor.Minimum = keyWordMin
+        If editor.Maximum <> keyWordMax Then editor.Maximum = keyWordMax
         If inValue < keyWordMin Then inValue = keyWordMin
         If inValue > keyWordMax Then inValue = keyWordMax
 
 
     End Sub
-    Public Sub fixValueRanges(ByRef inFce As FloatCellEditorFW, keyWordMin As Single, keyWordMax As Single, ByRef inValue As Single)
+    Public Sub fixValueRanges(ByRef editor As FloatCellEditorFW, keyWordMin As Single, keyWordMax As Single, ByRef inValue As Single)
 
-        If Convert.ToSingle(inFce.Minimum) <> keyWordMin Then inFce.Minimum = keyWordMin
-        If Convert.ToSingle(inFce.Maximum) <> keyWordMax Then inFce.Maximum = keyWordMax
+        If Convert.ToSingle(editor.Minimum) <> keyWordMin Then editor.Minimum = keyWordMin
+        If Convert.ToSingle(editor.Maximum) <> keyWordMax Then editor.Maximum = keyWordMax
         If inValue < keyWordMin Then inValue = keyWordMin
         If inValue > keyWordMax Then inValue = keyWordMax
 
 
     End Sub
-    Public Sub fixValueRanges(ByRef inFce As IntUpDownFW, keyWordMin As Int64, keyWordMax As Int64, ByRef inValue As Int64)
+    Public Sub fixValueRanges(ByRef editor As IntUpDownFW, keyWordMin As Int64, keyWordMax As Int64, ByRef inValue As Int64)
 
-        If inFce.Minimum <> keyWordMin Then inFce.Minimum = keyWordMin
-        If inFce.Maximum <> keyWordMax Then inFce.Maximum = keyWordMax
+        If editor.Minimum <> keyWordMin Then editor.Minimum = keyWordMin
+        If editor.Maximum <> keyWordMax Then editor.Maximum = keyWordMax
         If inValue < keyWordMin Then inValue = keyWordMin
         If inValue > keyWordMax Then inValue = keyWordMax
 
