@@ -16,7 +16,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub DelAll()
         On Error Resume Next
-        Dim insertedvalue As Boolean = False
+        Dim deletionPlanned As Boolean = False
 
         ' The Editor always works on row 0 of EditEntryList, so an empty Editor means there is
         ' nothing to plan.
@@ -43,7 +43,7 @@ Partial Public Class Form1
                         addMod(EditEntryList(0).eKeyword, "Any value", Nothing, Nothing, Nothing, "Deleted", ISCurrentlyTypes.IsDeletingAllKeyword, False, EditEntryList(0).edataType, HeaderValsOLV1.SelectedIndex)
                         MessageTextBox.Text = EditEntryList(0).eKeyword & " marked for all Keyword deletion in the Update Plan"
 
-                        insertedvalue = True 'needed because appIsCurrently has to be set to isNothing to avoid crossing threads.
+                        deletionPlanned = True 'needed because appIsCurrently has to be set to isNothing to avoid crossing threads.
                     Else
                         MessageTextBox.Text = EditEntryList(0).eKeyword & " cannot be deleted according to dictionary. "
                     End If
@@ -52,7 +52,7 @@ Partial Public Class Form1
                     MessageTextBox.Text = EditEntryList(0).eKeyword & " marked for all Keyword deletion in the Update Plan"
                     addMod(EditEntryList(0).eKeyword, "Any value", Nothing, Nothing, Nothing, "Deleted", ISCurrentlyTypes.IsDeletingAllKeyword, False, EditEntryList(0).edataType, 0)
 
-                    insertedvalue = True 'needed because appIsCurrently has to be set to isNothing to avoid crossing threads.
+                    deletionPlanned = True 'needed because appIsCurrently has to be set to isNothing to avoid crossing threads.
                 End If
             Else
                 MessageTextBox.Text = " Matching deletion already exists in the Update Plan. Not added."
@@ -62,7 +62,7 @@ Partial Public Class Form1
         ' Reset before prepareEdit, because prepareEdit must not see a deletion still in progress.
         appIsCurrently = ISCurrentlyTypes.isNothing
 
-        If insertedvalue Then
+        If deletionPlanned Then
             prepareEdit(ProcID.updateButton)
         End If
 
@@ -210,7 +210,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub InsertReplace()
         Dim hCN As String = "", hCV As String = "", hCC As String = "", hKeyLoc As Integer = -1
-        Dim strInsertModMade As Boolean = False
+        Dim modAdded As Boolean = False
         Dim editStat As editedValueStatus = EditEntryList(0).GeteStatus
 
         If Not HeaderValsOLV1.SelectedIndex < 0 Then
@@ -259,7 +259,7 @@ Partial Public Class Form1
                     ' when the card has a library entry; otherwise it is isUnknown.
                     addMod(edKeyword, singleFileHeader(HeaderValsOLV1.SelectedIndex).CardValue, "=", singleFileHeader(HeaderValsOLV1.SelectedIndex).CardComment, edValue, RTrim(edComment), ISCurrentlyTypes.fromAny, False, ndtype, HeaderValsOLV1.SelectedIndex) 'insert value for keywords without values
                     displayMessage("Data replacement in " + edKeyword + " was added to the Update Plan. ", False, False)
-                    strInsertModMade = True
+                    modAdded = True
                 End If
 
             End If
@@ -277,7 +277,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub insertupdate()
         Dim hCN As String = "", hCV As String = "", hCC As String = "", hKeyLoc As Integer = -1
-        Dim strInsertModMade As Boolean = False
+        Dim modAdded As Boolean = False
         Dim editStat As editedValueStatus = EditEntryList(0).GeteStatus
 
         If appIsCurrently = ISCurrentlyTypes.fromHeader Then
@@ -333,7 +333,7 @@ Partial Public Class Form1
                             End If
                             addMod(edKeyword, singleFileHeader(HeaderValsOLV1.SelectedIndex).CardValue, "=", singleFileHeader(HeaderValsOLV1.SelectedIndex).CardComment, edValue, RTrim(edComment), ISCurrentlyTypes.fromHeader, False, ndtype, HeaderValsOLV1.SelectedIndex) 'update value for keywords without values
                             displayMessage("Update to " + edKeyword + " was added to the Update Plan. ", False, False)
-                            strInsertModMade = True
+                            modAdded = True
                         End If
                     Else
                         displayMessage("Update requires Editor data and header data to be different. Update not added.", False, True)
@@ -682,12 +682,12 @@ Partial Public Class Form1
 
 
     Private Sub NewHeaderOLV_CellToolTipShowing(sender As Object, e As ToolTipShowingEventArgs) Handles NewHeaderOLV.CellToolTipShowing
-        Dim AdjustedWidth As Single, addedLines As Single
+        Dim AdjustedWidth As Single, tipHeight As Single
 
         If e.RowIndex >= 0 And modCount > 0 Then
             ' The tooltip's maximum width is set from the pixel width computed for this tip text.
             ' ModList is indexed by row, so plan rows must stay in ModList order.
-            StringLengthToPixels(ModList(e.RowIndex).strTip, e.ToolTipControl.Font.Name, e.ToolTipControl.Font.Size, AdjustedWidth, addedLines)
+            StringLengthToPixels(ModList(e.RowIndex).strTip, e.ToolTipControl.Font.Name, e.ToolTipControl.Font.Size, AdjustedWidth, tipHeight)
             e.ToolTipControl.SetMaxWidth(CInt(AdjustedWidth))
             e.Text = ModList(e.RowIndex).strTip
         End If

@@ -9,12 +9,13 @@ Partial Public Class Form1
 
     Private Sub ForceBut_Click(sender As Object, e As EventArgs)
         ' We are going to rewrite the Modification List , starting with the first "fresh" insert, then all the rest of the list from the old 
-        ' Start is holding where we are on the source. x is where we are writing the destination
+        ' readIndex is holding where we are on the source. writeIndex is where we are writing the
+        ' destination
         Dim ModListBuffer(256) As Modifications
-        Dim x As UInt32 = 0
+        Dim writeIndex As UInt32 = 0
         Dim listCount As UInt32 = CType(NewHeaderOLV.Items.Count, UInt32)
         Dim checkCount As Integer = NewHeaderOLV.CheckedIndices.Count
-        Dim Start As UInt32 = 0
+        Dim readIndex As UInt32 = 0
 
         If checkCount > 0 Then
             displayMessage("Inserting " & checkCount & " Update Plan entries. ", False, False)
@@ -36,39 +37,39 @@ Partial Public Class Form1
                 End If
 
                 'Copy the entries up to the selected update.
-                Dim j1 As Short
-                For j As Integer = Start To NewHeaderOLV.CheckedIndices(i) Step 1
+                Dim existingIndex As Short
+                For j As Integer = readIndex To NewHeaderOLV.CheckedIndices(i) Step 1
                     If j > NewHeaderOLV.CheckedIndices(i) Then Exit For
-                    ModListBuffer(x) = ModList(j)
-                    x += 1
+                    ModListBuffer(writeIndex) = ModList(j)
+                    writeIndex += 1
                 Next
 
                 '   Find any existing identical entry.
-                j1 = FindEdit(eKey, eLineString, appIsCurrently, 1)
-                If j1 < 0 Then
-                    ModListBuffer(x).keyWord = eKey
-                    ModListBuffer(x).newData = eLine
-                    ModListBuffer(x).newComment = eComment
-                    ModListBuffer(x).ModType = ISCurrentlyTypes.fromLibrary
-                    ModListBuffer(x).oldData = ""
-                    ModListBuffer(x).oldComment = ""
-                    x += 1
+                existingIndex = FindEdit(eKey, eLineString, appIsCurrently, 1)
+                If existingIndex < 0 Then
+                    ModListBuffer(writeIndex).keyWord = eKey
+                    ModListBuffer(writeIndex).newData = eLine
+                    ModListBuffer(writeIndex).newComment = eComment
+                    ModListBuffer(writeIndex).ModType = ISCurrentlyTypes.fromLibrary
+                    ModListBuffer(writeIndex).oldData = ""
+                    ModListBuffer(writeIndex).oldComment = ""
+                    writeIndex += 1
                 End If
 
-                Start = CType(NewHeaderOLV.CheckedIndices(i) + 1, UInt32)
+                readIndex = CType(NewHeaderOLV.CheckedIndices(i) + 1, UInt32)
 
             Next
 
-            If Start < modCount Then
-                For k As Long = Start To modCount - 1
-                    ModListBuffer(x) = ModList(k)
-                    x += 1
+            If readIndex < modCount Then
+                For k As Long = readIndex To modCount - 1
+                    ModListBuffer(writeIndex) = ModList(k)
+                    writeIndex += 1
                 Next
             End If
 
-            ' x de facto another Counter for ModList
+            ' writeIndex de facto another Counter for ModList
             ModList = CType(ModListBuffer.Clone, Modifications())
-            modCount = x
+            modCount = writeIndex
 
             refreshChangeView(-1)
 
@@ -562,19 +563,19 @@ Partial Public Class Form1
             Dim eValue As String = EditEntryList(0).eValue
             Dim eComment As String = EditEntryList(0).eComment
             Dim edataType As FITSdataType = EditEntryList(0).edataType
-            Dim j As Integer
+            Dim libIndex As Integer
             prepareRemoveMod = -1
             Dim eString As String = LTrim(RTrim(ekey & singleFileHeader(HeaderValsOLV1.SelectedIndex).CardValue & eComment))
 
             '   See if there is an earlier update line matching this
-            Dim j1 As Short = -1
-            j1 = FindEdit(ekey, eString, ISCurrentlyTypes.isDeletingSpecificRecord, 0)
+            Dim existingIndex As Short = -1
+            existingIndex = FindEdit(ekey, eString, ISCurrentlyTypes.isDeletingSpecificRecord, 0)
 
-            j = findKeywordInLibrary(ekey)
+            libIndex = findKeywordInLibrary(ekey)
 
-            If j1 < 0 Then
-                If Not (j < 0) Then 'Found a record in the header. Can it be deleted?
-                    If fdt(j).IsRemovable Then
+            If existingIndex < 0 Then
+                If Not (libIndex < 0) Then 'Found a record in the header. Can it be deleted?
+                    If fdt(libIndex).IsRemovable Then
                         Call addMod(singleFileHeader(HeaderValsOLV1.SelectedIndex).CardName, singleFileHeader(HeaderValsOLV1.SelectedIndex).CardValue, singleFileHeader(HeaderValsOLV1.SelectedIndex).CardAssignment, singleFileHeader(HeaderValsOLV1.SelectedIndex).CardComment, Nothing, "Deleted", ISCurrentlyTypes.isDeletingSpecificRecord, Nothing, EditEntryList(0).edataType, HeaderValsOLV1.SelectedIndex)  'FromHeader data value added not FromNewPlan value
 
                         MessageTextBox.Text = EditEntryList(0).eKeyword & " Set for matching record delete in Update Plan"
@@ -591,7 +592,7 @@ Partial Public Class Form1
                     newEntryDone = True
                 End If
             Else
-                If j1 < 0 Then
+                If existingIndex < 0 Then
                     MessageTextBox.Text = "Only exact record matches from a file may be deleted"
                 Else
                     MessageTextBox.Text = " Matching deletion already exists in Update Plan. Not added."

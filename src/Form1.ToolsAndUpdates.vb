@@ -302,28 +302,28 @@ Partial Public Class Form1
     Private Sub CheckedListBoxTools_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CheckedListBoxTools.SelectedIndexChanged
         ' SelectedIndex is -1 when nothing is selected. Tools is indexed in the same order as the
         ' list items.
-        Dim CS = CheckedListBoxTools.SelectedIndex
-        If CS >= 0 Then
-            Dim titleString As String = Tools(CS).ToolName & Environment.NewLine & Environment.NewLine
+        Dim toolIndex = CheckedListBoxTools.SelectedIndex
+        If toolIndex >= 0 Then
+            Dim toolInfoText As String = Tools(toolIndex).ToolName & Environment.NewLine & Environment.NewLine
             ' Only "Y" enables running the tool. A status other than "Y" or "N" leaves the button
             ' and status text unchanged.
-            If Tools(CS).ToolStatus = "Y" Then
-                titleString &= "This Tool IS AVAILABLE for use" & Environment.NewLine & Environment.NewLine
+            If Tools(toolIndex).ToolStatus = "Y" Then
+                toolInfoText &= "This Tool IS AVAILABLE for use" & Environment.NewLine & Environment.NewLine
                 BtnRunTool.Enabled = True
-                ToolStatusRTB.Text = Tools(CS).ToolName
-            ElseIf Tools(CS).ToolStatus = "N" Then
+                ToolStatusRTB.Text = Tools(toolIndex).ToolName
+            ElseIf Tools(toolIndex).ToolStatus = "N" Then
                 BtnRunTool.Enabled = False
-                titleString &= "This Tool IS currently NOT AVAILABLE for use" & Environment.NewLine & Environment.NewLine
+                toolInfoText &= "This Tool IS currently NOT AVAILABLE for use" & Environment.NewLine & Environment.NewLine
                 ToolStatusRTB.Text = "Not Available"
             End If
 
-            titleString &= Tools(CS).ToolDescription & Environment.NewLine & Environment.NewLine
+            toolInfoText &= Tools(toolIndex).ToolDescription & Environment.NewLine & Environment.NewLine
 
-            titleString &= Tools(CS).ToolNote
+            toolInfoText &= Tools(toolIndex).ToolNote
 
 
             RichTextBoxToolInfo.Text = ""
-            RichTextBoxToolInfo.Text = FormatStops2(titleString, ("/r/n"))
+            RichTextBoxToolInfo.Text = FormatStops2(toolInfoText, ("/r/n"))
 
         End If
     End Sub
@@ -344,8 +344,8 @@ Partial Public Class Form1
         ' checked again here.
         If Tools(CheckedListBoxTools.SelectedIndex).ToolStatus = "Y" Then
 
-            Dim ToolPath As String = Tools(CheckedListBoxTools.SelectedIndex).ToolFile
-            Dim toolsPath = Path.GetDirectoryName(New Uri(Assembly.GetExecutingAssembly().CodeBase).LocalPath)
+            Dim toolFileName As String = Tools(CheckedListBoxTools.SelectedIndex).ToolFile
+            Dim programFolder = Path.GetDirectoryName(New Uri(Assembly.GetExecutingAssembly().CodeBase).LocalPath)
             ToolStatusRTB.Text = "Running Tool. Please Wait..."
 
             Dim toolProcess As Process = New Process()
@@ -354,8 +354,8 @@ Partial Public Class Form1
                 ' With UseShellExecute set to True, CreateNoWindow has no effect.
                 toolProcess.StartInfo.UseShellExecute = True
                 ' CodeBase is a file URI; its LocalPath is the program's own file, e.g. "C:\App\x.exe"
-                ' or "/opt/app/x.exe", so toolsPath is the program's folder on every system.
-                toolProcess.StartInfo.FileName() = toolsPath & "\" & ToolPath
+                ' or "/opt/app/x.exe", so programFolder is the program's folder on every system.
+                toolProcess.StartInfo.FileName() = programFolder & "\" & toolFileName
                 toolProcess.StartInfo.CreateNoWindow = True
                 toolProcess.Start()
 

@@ -4,9 +4,9 @@ Imports BrightIdeasSoftware
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub updateModCounts(inMod As Integer, UpdateVal As Integer, ModType As ISCurrentlyTypes)
-        ViewUpdatesTab.Text = "Update Plan (" & inMod & ")"
-        lastRunStats.modCount = inMod
+    Private Sub updateModCounts(planCount As Integer, UpdateVal As Integer, ModType As ISCurrentlyTypes)
+        ViewUpdatesTab.Text = "Update Plan (" & planCount & ")"
+        lastRunStats.modCount = planCount
         ' A nonzero UpdateVal is added to the counter for ModType, and removals pass -1. Zero
         ' resets that counter instead. ModTypes not listed leave every counter unchanged.
         If UpdateVal <> 0 Then
@@ -83,7 +83,7 @@ Partial Public Class Form1
         Dim modStart As Int16
         Dim oldCardStr, cardKeyword, newCardStr As String
         Dim rowRemoveEdit As Boolean
-        Dim isLibrary As String
+        Dim inFileFlag As String
         UpdateList = New List(Of UpdatePlanEntry)
         ' With modCount 0 the loop does not run, and an empty list is loaded into the view.
         For modStart = 0 To modCount - 1
@@ -104,11 +104,11 @@ Partial Public Class Form1
             End If
 
             If ModList(modStart).ModType <> ISCurrentlyTypes.fromLibrary Then
-                isLibrary = "Y"
+                inFileFlag = "Y"
             Else
-                isLibrary = "N"
+                inFileFlag = "N"
             End If
-            UpdateList.Add(New UpdatePlanEntry(rowRemoveEdit, ModList(modStart).ModType, cardKeyword, oldCardStr, "", newCardStr, "", isLibrary))
+            UpdateList.Add(New UpdatePlanEntry(rowRemoveEdit, ModList(modStart).ModType, cardKeyword, oldCardStr, "", newCardStr, "", inFileFlag))
             UpdateType.AspectGetter = Function(row As Object) As String
                                           Dim uType As ISCurrentlyTypes
                                           Dim typeStr As String
@@ -147,56 +147,56 @@ Partial Public Class Form1
         WICVerTB.Text = "None"
         PropVerTB.Text = "None"
         LibVerTB.Text = "None"
-        Dim regkey, regkey2, regkey3, retval As RegistryKey
-        Dim WICfullName, PropfullName, LibFullName, PreviewfullName, H4W2FullName, F4W2CPFullName As String
+        Dim softwareKey, dorlenorKey, fits4Win2Key, versionsKey As RegistryKey
+        Dim WICVersion, PropVersion, LibVersion, PreviewVersion, FITS4WinVersion, F4W2CPVersion As String
         ' A missing Dorlenor, FITS4Win2 or Versions key makes OpenSubKey return Nothing. The next
         ' call then throws, the outer Catch takes it, and any text boxes not yet read keep their
         ' defaults.
-        regkey = Registry.CurrentUser.OpenSubKey("Software")            ' returns a registry key
+        softwareKey = Registry.CurrentUser.OpenSubKey("Software")            ' returns a registry key
         Try
-            regkey2 = regkey.OpenSubKey("Dorlenor")
+            dorlenorKey = softwareKey.OpenSubKey("Dorlenor")
             Try
-                regkey3 = regkey2.OpenSubKey("FITS4Win2")
+                fits4Win2Key = dorlenorKey.OpenSubKey("FITS4Win2")
                 Try
-                    retval = regkey3.OpenSubKey("Versions")
+                    versionsKey = fits4Win2Key.OpenSubKey("Versions")
                     Try
                         ' A missing value returns Nothing, which leaves the text box empty rather
                         ' than showing the default.
-                        F4W2CPFullName = retval.GetValue("TORDAREX")
-                        CPVerTB.Text = F4W2CPFullName
+                        F4W2CPVersion = versionsKey.GetValue("TORDAREX")
+                        CPVerTB.Text = F4W2CPVersion
                     Finally
                     End Try
                     Try
-                        H4W2FullName = retval.GetValue("FITS4Win2")
-                        FITS4WinVerTB.Text = H4W2FullName
+                        FITS4WinVersion = versionsKey.GetValue("FITS4Win2")
+                        FITS4WinVerTB.Text = FITS4WinVersion
                     Finally
                     End Try
                     Try
-                        WICfullName = retval.GetValue("FITSDecoder")
-                        WICVerTB.Text = WICfullName
+                        WICVersion = versionsKey.GetValue("FITSDecoder")
+                        WICVerTB.Text = WICVersion
                     Finally
                     End Try
                     Try
-                        PropfullName = retval.GetValue("FITSPropertyHandler")
-                        PropVerTB.Text = PropfullName
-                        PropertyLibTitle.Text = " Image Property v" & PropfullName
+                        PropVersion = versionsKey.GetValue("FITSPropertyHandler")
+                        PropVerTB.Text = PropVersion
+                        PropertyLibTitle.Text = " Image Property v" & PropVersion
                     Finally
                     End Try
                     Try
-                        LibFullName = retval.GetValue("FITSPropertyLibrary")
-                        LibVerTB.Text = LibFullName
-                        KeyWorldLibTitle.Text = "Keyword Library v" & LibFullName
+                        LibVersion = versionsKey.GetValue("FITSPropertyLibrary")
+                        LibVerTB.Text = LibVersion
+                        KeyWorldLibTitle.Text = "Keyword Library v" & LibVersion
                     Finally
                     End Try
                     Try
-                        LibFullName = retval.GetValue("FITSPropertyLibrary")
-                        LibVerTB.Text = LibFullName
-                        KeyWorldLibTitle.Text = "Keyword Library v" & LibFullName
+                        LibVersion = versionsKey.GetValue("FITSPropertyLibrary")
+                        LibVerTB.Text = LibVersion
+                        KeyWorldLibTitle.Text = "Keyword Library v" & LibVersion
                     Finally
                     End Try
                     Try
-                        PreviewfullName = retval.GetValue("FITSPreviewHandler")
-                        PreviewVerTB.Text = PreviewfullName
+                        PreviewVersion = versionsKey.GetValue("FITSPreviewHandler")
+                        PreviewVerTB.Text = PreviewVersion
                     Finally
                     End Try
                 Finally
@@ -205,7 +205,7 @@ Partial Public Class Form1
             End Try
         Catch
         End Try
-        For Each key In {retval, regkey3, regkey2, regkey}
+        For Each key In {versionsKey, fits4Win2Key, dorlenorKey, softwareKey}
             If key IsNot Nothing Then key.Close()
         Next
         ' Runs whether or not the registry reads succeeded.
@@ -268,21 +268,21 @@ Partial Public Class Form1
         ' Bounds 0 to 256 give 257 slots, so the condensed plan can hold at most 257 entries, and
         ' ModList takes this length after the clone.
         Dim newModList(256) As Modifications
-        Dim errvar As DialogResult
+        Dim reply As DialogResult
         modCounter = 0
         Dim modLen As UInt32 = NewHeaderOLV.Items.Count
         Dim numChecked As Integer = NewHeaderOLV.CheckedIndices.Count
-        Dim makeReflect As UInt32 = 0
+        Dim nextToCopy As UInt32 = 0
         If numChecked > 0 And modLen > 0 Then
-            errvar = MessageBox.Show("Delete " & numChecked & " selected Update Plan entries. Are you sure ? ", "TORDAREX - Delete Plan Entries", MessageBoxButtons.YesNo)
-            If errvar = DialogResult.Yes Then
+            reply = MessageBox.Show("Delete " & numChecked & " selected Update Plan entries. Are you sure ? ", "TORDAREX - Delete Plan Entries", MessageBoxButtons.YesNo)
+            If reply = DialogResult.Yes Then
                 For intX = 0 To numChecked - 1
                     ' Walks the checked rows in the order CheckedIndices gives them, copying every
                     ' entry before the next checked row and skipping that row. Row positions must
                     ' match ModList indices, which holds because refreshChangeView builds rows in
                     ' ModList order. Example: modCount 5 with rows 1 and 3 checked copies 0, skips
                     ' 1, copies 2, skips 3, and the remainder step copies 4, leaving modCounter 3.
-                    For modstart = makeReflect To modCount - 1
+                    For modstart = nextToCopy To modCount - 1
                         If modstart < NewHeaderOLV.CheckedIndices.Item(intX) Then
                             newModList(modCounter) = ModList(modstart)
                             modCounter += 1
@@ -290,14 +290,14 @@ Partial Public Class Form1
                             updateModCounts(CInt(modstart), -1, ModList(modstart).ModType)
                             ' Copying resumes after the skipped entry, so each checked entry is
                             ' dropped once and its type counter is lowered by one.
-                            makeReflect = modstart + 1
+                            nextToCopy = modstart + 1
                             Exit For
                         End If
                     Next
                 Next
                 'Copy the remainder of the modList
-                If makeReflect < modCount Then
-                    For modstart = makeReflect To modCount - 1
+                If nextToCopy < modCount Then
+                    For modstart = nextToCopy To modCount - 1
                         newModList(modCounter) = ModList(modstart)
                         modCounter += 1
                     Next
@@ -321,12 +321,12 @@ Partial Public Class Form1
     End Sub
 
     Private Sub WipePlanBut_Click(sender As Object, e As EventArgs)
-        Dim errvar As DialogResult
+        Dim reply As DialogResult
         Dim modLen As UInt32 = NewHeaderOLV.Items.Count
         If modCount > 0 And modLen > 0 Then
             Dim plancount As Int32 = UpdateList.Count
-            errvar = MessageBox.Show("Wipe all " & plancount & " Update Plan entries. Are you sure ? ", "TORDAREX - Delete Plan Entries", MessageBoxButtons.YesNo)
-            If errvar = DialogResult.Yes Then
+            reply = MessageBox.Show("Wipe all " & plancount & " Update Plan entries. Are you sure ? ", "TORDAREX - Delete Plan Entries", MessageBoxButtons.YesNo)
+            If reply = DialogResult.Yes Then
 
                 ' The view, modCount and the planned counts of each kind are reset here.
                 ' UpdateList keeps its entries until the next refreshChangeView.
@@ -352,8 +352,8 @@ Partial Public Class Form1
 
     Private Sub RemoveFileButton_Click(sender As Object, e As EventArgs) Handles RemoveFileButton.Click
         Dim newFileDetails(1) As FileDetails
-        Dim modnewcounter As Integer = -1
-        Dim errvar As DialogResult
+        Dim lastKeptIndex As Integer = -1
+        Dim reply As DialogResult
         Dim countChecked As Integer
         ' The number of files that survive the removal. Zero goes to the clear-everything branch
         ' below.
@@ -361,14 +361,14 @@ Partial Public Class Form1
         Dim selectedRowIndex = FileListOLV.SelectedIndex
         countChecked = FileListOLV.CheckedIndices.Count
         If countChecked > 0 Then
-            errvar = MessageBox.Show("Remove " & FileListOLV.CheckedIndices.Count & " files from the list. Are you sure ? ", "TORDAREX - Delete Plan Entries", MessageBoxButtons.YesNo)
-            If newFileCount > 0 And errvar = DialogResult.Yes Then
+            reply = MessageBox.Show("Remove " & FileListOLV.CheckedIndices.Count & " files from the list. Are you sure ? ", "TORDAREX - Delete Plan Entries", MessageBoxButtons.YesNo)
+            If newFileCount > 0 And reply = DialogResult.Yes Then
                 ' Bounds 0 to newFileCount leave one spare slot beyond the surviving files.
                 ReDim newFileDetails(0 To newFileCount)
-                For modnewstart As Integer = 0 To loadedFileList.Count - 1
+                For fileIndex As Integer = 0 To loadedFileList.Count - 1
                     Dim entryFound = False
                     For rowIndx = 0 To FileListOLV.CheckedIndices.Count - 1
-                        If FileListOLV.CheckedIndices(rowIndx) = modnewstart Then
+                        If FileListOLV.CheckedIndices(rowIndx) = fileIndex Then
                             entryFound = True
                             ' Each removed row above the selection moves it up one, so the same
                             ' file stays selected. Example: selection 4 with rows 1 and 2 removed
@@ -380,28 +380,28 @@ Partial Public Class Form1
                         End If
                     Next
                     If Not entryFound Then
-                        modnewcounter += 1
+                        lastKeptIndex += 1
                         ' Surviving entries keep their original order.
-                        newFileDetails(modnewcounter) = fd(modnewstart)
+                        newFileDetails(lastKeptIndex) = fd(fileIndex)
                     End If
                 Next
 
                 'Transfer the condensed modlist to newfileList
-                If modnewcounter >= 0 Then
+                If lastKeptIndex >= 0 Then
                     ReDim fd(0 To newFileCount + 1)
                     fd = newFileDetails.Clone
                     loadedFileList.Clear()
-                    For modindex As Integer = 0 To modnewcounter
+                    For keptIndex As Integer = 0 To lastKeptIndex
                         ' The rebuilt list starts with every file unchecked.
-                        loadedFileList.Add(New loadedFiles(False, fd(modindex).fileName))
+                        loadedFileList.Add(New loadedFiles(False, fd(keptIndex).fileName))
                     Next
-                    modnewcounter = 0
+                    lastKeptIndex = 0
                 End If
                 ' If the old selection is gone or out of range, the first file is selected.
                 If selectedRowIndex > loadedFileList.Count - 1 Or selectedRowIndex < 0 Then selectedRowIndex = 0
                 loadFileList(selectedRowIndex, True)
                 updateFileCounts()
-            ElseIf newFileCount = 0 And errvar = DialogResult.Yes Then
+            ElseIf newFileCount = 0 And reply = DialogResult.Yes Then
                 loadedFileList.Clear()
                 HeaderValsOLV1.Items.Clear()
                 EditValOLV.Items.Clear()
@@ -432,7 +432,7 @@ Partial Public Class Form1
     End Sub
 
     Public Sub InsertGlobal(InsertCheck As Boolean, forceDupe As Boolean)
-        Dim addations As Integer
+        Dim existingIndex As Integer
         Dim eKeyword As String = "Unknown"
         Dim eValue, eComment As String
         eValue = Nothing
@@ -448,10 +448,10 @@ Partial Public Class Form1
         ' The trimmed keyword, value and comment together form the key used to find an existing
         ' insert.
         eNewCardStr = LTrim(RTrim(eKeyword & eValue & eComment))
-        addations = FindEdit(eKeyword, eNewCardStr, ISCurrentlyTypes.fromLibrary, 1)
+        existingIndex = FindEdit(eKeyword, eNewCardStr, ISCurrentlyTypes.fromLibrary, 1)
         ' A negative result means no matching insert is in the plan, so the new one is added at
         ' the selected header row.
-        If addations < 0 Then
+        If existingIndex < 0 Then
             addMod(eKeyword, "Any", Nothing, Nothing, eValue, eComment, ISCurrentlyTypes.fromLibrary, False, dT, HeaderValsOLV1.SelectedIndex)
             displayMessage(eKeyword & " Insert has been added to the Update Plan.", False, False)
             addToPlan = True
