@@ -1,7 +1,7 @@
 Imports Microsoft.WindowsAPICodePack.Shell
 Imports TORDAREX
 
-''' <summary>The File Explorer tab (J21).</summary>
+''' <summary>The File Explorer tab.</summary>
 Public Class ExplorerTests
 
     Private Shared Sub Open(f As Form1, folder As String)

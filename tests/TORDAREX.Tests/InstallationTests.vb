@@ -1,7 +1,7 @@
 Imports Microsoft.Win32
 Imports TORDAREX
 
-''' <summary>Tools, versions and update checks, registration and links (J22 to J25).</summary>
+''' <summary>Tools, versions and update checks, registration and links.</summary>
 Public Class InstallationTests
 
     <Fact>

@@ -1,6 +1,6 @@
 Imports TORDAREX
 
-''' <summary>Keyword library and image properties against a loaded header (J9, J10, J11).</summary>
+''' <summary>Keyword library and image properties against a loaded header.</summary>
 Public Class LibraryTests
 
     Private Shared Function Header(ParamArray cards() As String) As String

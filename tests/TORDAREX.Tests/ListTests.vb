@@ -2,7 +2,7 @@ Imports System.Drawing
 Imports BrightIdeasSoftware
 Imports TORDAREX
 
-''' <summary>The file list, header list, Editor and Update Plan lists (J6, J7, J12, J17).</summary>
+''' <summary>The file list, header list, Editor and Update Plan lists.</summary>
 Public Class ListTests
 
     <Fact>

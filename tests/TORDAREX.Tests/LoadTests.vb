@@ -1,6 +1,6 @@
 Imports TORDAREX
 
-''' <summary>Loading and removing files (J2, J3, J4, J8).</summary>
+''' <summary>Loading and removing files.</summary>
 Public Class LoadTests
 
     Private Shared Function Names(f As Form1) As String()

@@ -1,7 +1,7 @@
 Imports System.Text
 Imports TORDAREX
 
-''' <summary>Planning changes and applying them to the checked files (J13 to J20).</summary>
+''' <summary>Planning changes and applying them to the checked files.</summary>
 Public Class PlanTests
 
     Private Shared Function Plan(f As Form1) As String()
